@@ -1,0 +1,60 @@
+Imports System.Drawing.Printing
+Imports System.Windows.Forms
+Public Class InheritedPrintPreview
+    Inherits PrintPreviewDialog
+
+    Private tsb As ToolStripButton
+
+    ''' <summary>
+    ''' Relies on PrintPreviewDialog keeping its toolstrip at Controls(1) and its print button
+    ''' at Items(0); if that layout differs, the DirectCast calls throw.
+    ''' </summary>
+    Public Sub New()
+        Dim button As ToolStripButton
+        Dim toolstrip As ToolStrip
+
+        ' Get a reference to the Toolstrip in order to 
+        ' configure the Toolstrip with a customized 
+        ' print button.
+        toolstrip = DirectCast(Me.Controls(1), ToolStrip)
+
+        ' Get a reference to the standard toolstrip print 
+        ' button that ships with PrintPreviewDialog.
+        tsb = DirectCast(toolstrip.Items(0), ToolStripButton)
+
+        ' Disable the original Print button by making it invisible
+        ' and unavailable to the user.
+        tsb.Enabled = False
+        tsb.Visible = False
+
+        ' Configure a customized Print button that will be displayed in
+        ' the PrintPreviewDialog toolstrip.
+        button = New ToolStripButton( _
+            "Print", _
+            tsb.Image, _
+            New EventHandler(AddressOf tsb_click))
+
+        ' Display the Image instead of text on the Toolstrip.
+        button.DisplayStyle = ToolStripItemDisplayStyle.Image
+
+        ' Add the customized print button to the Toolstrip.
+        toolstrip.Items.Insert(1, button)
+
+    End Sub
+
+    ''' <summary>
+    ''' Cancelling the printer dialog prints nothing.
+    ''' </summary>
+    Private Sub tsb_click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim dlg As PrintDialog = New PrintDialog()
+
+        ' Display the PrintDialog.
+        If dlg.ShowDialog() = DialogResult.OK Then
+            ' The dialog has no Document attached, so only the chosen printer name is copied
+            ' onto Document before printing.
+            Document.PrinterSettings.PrinterName = dlg.PrinterSettings.PrinterName
+            Document.Print()
+        End If
+    End Sub
+
+End Class
