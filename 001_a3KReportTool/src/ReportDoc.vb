@@ -55,13 +55,13 @@ Public Class ReportDoc
 
     Public Sub New(ByVal reportDefinition As reportDefinition, ByVal d1 As DateTime, ByVal d2 As DateTime, _
         Optional ByVal processState As String = "", Optional ByVal processDateMode As String = "")
-        m_doc = DominoConnect.db.CreateDocument
+        m_doc = SharedModule.DominoConnect.db.CreateDocument
         m_doc.ReplaceItemValue("form", "reportExec")
         m_doc.ReplaceItemValue("idReport", reportDefinition.Id)
         ' The definition name with "*" appended; SaveReport later replaces it with the name the
         ' user chooses.
         m_doc.ReplaceItemValue("reportName", reportDefinition.Name & "*")
-        m_doc.ReplaceItemValue("reportUserName", DominoConnect.UserName)
+        m_doc.ReplaceItemValue("reportUserName", SharedModule.DominoConnect.UserName)
         m_doc.ReplaceItemValue("idReportType", reportDefinition.Type)
 
         m_doc.ReplaceItemValue("criteria1", d1)
@@ -84,7 +84,7 @@ Public Class ReportDoc
         m_doc.CopyItem(reportDefinition.AllAuthors, "")
         m_doc.CopyItem(reportDefinition.AllReaders, "")
         m_doc.CopyItem(reportDefinition.AvtorjiVS, "")
-        m_doc.ReplaceItemValue("AvtorjiVS", DominoConnect.UserName)
+        m_doc.ReplaceItemValue("AvtorjiVS", SharedModule.DominoConnect.UserName)
     End Sub
 
     ''' <summary>
@@ -93,7 +93,7 @@ Public Class ReportDoc
     Public Sub New(ByVal reportId As String)
         m_id = reportId
 
-        Dim execView = DominoConnect.db.GetView("execNoteId")
+        Dim execView = SharedModule.DominoConnect.db.GetView("execNoteId")
         ' Refreshed so a document saved moments ago is found by the lookup.
         execView.refresh()
         m_doc = execView.GetDocumentByKey(m_id, True)
@@ -174,13 +174,13 @@ Public Class ReportDoc
             ' is stored.
             m_doc.save(True, False, True)
             m_id = m_doc.NoteID
-            Dim agent = DominoConnect.db.GetAgent("(reportExecution)")
+            Dim agent = SharedModule.DominoConnect.db.GetAgent("(reportExecution)")
             agent.Run(m_id)
             ' The agent changes the stored document, so the in-memory copy is dropped and read
             ' again through the refreshed view.
             m_doc = Nothing
 
-            Dim execView = DominoConnect.db.GetView("execNoteId")
+            Dim execView = SharedModule.DominoConnect.db.GetView("execNoteId")
             execView.refresh()
             m_doc = execView.GetDocumentByKey(m_id, True)
 

@@ -21,7 +21,7 @@ Public Class dlgHelpAbout
         ' If reading any licence value throws, all four licence labels are blanked so no mix of
         ' real and placeholder text remains.
         Try
-            lblUserName.Text = DominoConnect.CommonUserName
+            lblUserName.Text = SharedModule.DominoConnect.CommonUserName
             lblCompany.Text = CustomerId
             lblLicenceType.Text = LicenceType
             ' An empty date leaves the line blank instead of showing the prefix alone.

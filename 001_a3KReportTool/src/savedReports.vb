@@ -11,7 +11,7 @@ Public Class SavedReports
         Dim i As Int16
 
 
-        view = DominoConnect.db.getView("reportExec")
+        view = SharedModule.DominoConnect.db.getView("reportExec")
         view.refresh()
         entries = view.AllEntries
 
