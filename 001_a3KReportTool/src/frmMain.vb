@@ -89,7 +89,7 @@ Public Class frmMain
     ''' </summary>
     Private Sub OnCurrent(ByVal action As Action(Of cTabFactory))
         If CurrentTab Is Nothing OrElse Not CurrentTab.m_IsFullInit Then
-            RTMessageBox(My.Resources.RT_MAIN_TXT0019, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            RTMessageBox(My.Resources.RT_MAIN_TXT0020, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             action(CurrentTab)
         End If

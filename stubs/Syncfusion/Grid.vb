@@ -184,30 +184,32 @@ Namespace Syncfusion.Windows.Forms.Grid
             g.Clip = oldClip
         End Sub
 
-        ' Rebuilds the view's columns from Binder.InternalColumns, then its rows.
+        ' Rebuilds the view's columns from Binder.InternalColumns (grid columns keep their widths), then its rows.
         Friend Sub BuildView()
+            Dim widths As List(Of Integer) = View.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Width).ToList()
             View.CurrentCell = Nothing
             View.Columns.Clear()
             For Each bc As GridBoundColumn In Model.Binder.InternalColumns
                 bc.Owner = Me
-                View.Columns.Add(New DataGridViewTextBoxColumn With {.SortMode = DataGridViewColumnSortMode.Programmatic, .Width = DefaultColWidth})
+                Dim width As Integer = If(AllowResizeToFit, 5, If(View.ColumnCount < widths.Count, widths(View.ColumnCount), DefaultColWidth))
+                View.Columns.Add(New DataGridViewTextBoxColumn With {.SortMode = DataGridViewColumnSortMode.Programmatic, .Width = width})
             Next
-            UpdateHeaders()
             ResetRows()
             If AllowResizeToFit Then
                 For Each c As DataGridViewColumn In View.Columns
-                    Dim w As Integer = TextRenderer.MeasureText(c.HeaderText, View.Font).Width + 20
                     For r As Integer = 1 To Math.Min(Model.RowCount, 100)
-                        w = Math.Max(w, TextRenderer.MeasureText(Model.CellText(r, Model.Binder.Order(c.Index)), View.Font).Width + 8)
+                        c.Width = Math.Max(c.Width, TextRenderer.MeasureText(Model.CellText(r, Model.Binder.Order(c.Index)), View.Font).Width + 8)
                     Next
-                    c.Width = w
                 Next
             End If
+            UpdateHeaders()
         End Sub
 
+        ' Shows the column headers; with AllowResizeToFit a column widens to its header.
         Friend Sub UpdateHeaders()
             For i As Integer = 0 To Math.Min(View.ColumnCount, Model.Binder.InternalColumns.Count) - 1
                 View.Columns(i).HeaderText = Model.GetCellStyle(0, Model.Binder.Order(i)).Text
+                If AllowResizeToFit Then View.Columns(i).Width = Math.Max(View.Columns(i).Width, TextRenderer.MeasureText(View.Columns(i).HeaderText, View.Font).Width + 20)
             Next
         End Sub
 

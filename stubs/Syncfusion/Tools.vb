@@ -131,8 +131,14 @@ Namespace Syncfusion.Windows.Forms.Tools
             If m_ctl IsNot Nothing Then Location = New Point(m_ctl.Left + DX - Width, m_ctl.Top + DY)
         End Sub
 
+        ' Size and place changes (the form's auto-scaling moves labels too) are followed by placing it anew.
         Protected Overrides Sub OnSizeChanged(ByVal e As EventArgs)
             MyBase.OnSizeChanged(e)
+            Place(Me, e)
+        End Sub
+
+        Protected Overrides Sub OnLocationChanged(ByVal e As EventArgs)
+            MyBase.OnLocationChanged(e)
             Place(Me, e)
         End Sub
     End Class
@@ -336,12 +342,11 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         Private Sub DoLayout(ByVal sender As Object, ByVal e As LayoutEventArgs)
             Const gap As Integer = 6
-            Dim r As Rectangle = m_container.DisplayRectangle
-            r = New Rectangle(r.X + m_container.Padding.Left, r.Y + m_container.Padding.Top, r.Width - m_container.Padding.Horizontal, r.Height - m_container.Padding.Vertical)
+            Dim r As Rectangle = m_container.DisplayRectangle ' (on Mono, within the padding)
             Dim items As List(Of Control) = m_container.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToList()
             Dim x As Integer = r.X + (r.Width - items.Sum(Function(c) c.Width) - gap * (items.Count - 1)) \ 2
             For Each c As Control In items
-                c.Location = New Point(x, r.Y + (r.Height - c.Height) \ 2)
+                c.Location = New Point(x, Math.Max(0, Math.Min(r.Y + (r.Height - c.Height) \ 2, m_container.ClientSize.Height - c.Height)))
                 x += c.Width + gap
             Next
         End Sub

@@ -10,8 +10,9 @@ Namespace Syncfusion.Windows.Forms.Tools
     Public Class MonthCalendarAdv
         Inherits UserControl
         Implements ISupportInitialize
-        Friend ReadOnly Month As New MonthCalendar With {.MaxSelectionCount = 1}
-        Private ReadOnly m_row As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 22, .Padding = New Padding(0, 1, 0, 1)}
+        ' Mono's MonthCalendar leaves out its day grid at fonts under 11 points.
+        Friend ReadOnly Month As New MonthCalendar With {.MaxSelectionCount = 1, .ShowToday = False, .ShowTodayCircle = False, .Font = New Font(FontFamily.GenericSansSerif, 11.0F)}
+        Private ReadOnly m_row As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 26, .Padding = New Padding(0, 1, 0, 1)}
         Public ReadOnly Property TodayButton As New ButtonAdv With {.Text = "Today", .Margin = Padding.Empty}
         Public ReadOnly Property NoneButton As New ButtonAdv With {.Text = "None", .Margin = Padding.Empty}
         Public Property AllowMultipleSelection As Boolean
@@ -46,6 +47,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
             MyBase.OnLayout(e)
             Month.Location = New Point((ClientSize.Width - Month.Width) \ 2, 0)
+            ' The buttons fill the row's height (Mono's buttons leave out a text that does not fit).
+            TodayButton.Height = m_row.Height - 2 : NoneButton.Height = m_row.Height - 2
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -80,7 +83,6 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Sub New()
             SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.Selectable Or ControlStyles.OptimizedDoubleBuffer, True)
             BackColor = SystemColors.Window
-            m_drop.Items.Add(New ToolStripControlHost(Calendar) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False})
             AddHandler Calendar.Month.DateSelected, Sub(s, e) Pick(e.Start, False)
             AddHandler Calendar.TodayButton.Click, Sub(s, e) Pick(Date.Today, False)
             AddHandler Calendar.NoneButton.Click, Sub(s, e) Pick(m_value, True)
@@ -130,7 +132,8 @@ Namespace Syncfusion.Windows.Forms.Tools
             End With
             Calendar.Dock = DockStyle.None
             Calendar.Size = Calendar.GetPreferredSize(Size.Empty)
-            m_drop.Items(0).Size = Calendar.Size
+            m_drop.Items.Clear()
+            m_drop.Items.Add(New ToolStripControlHost(Calendar) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False, .Size = Calendar.Size})
             m_drop.Show(Me, New Point(0, Height))
         End Sub
 
@@ -140,11 +143,8 @@ Namespace Syncfusion.Windows.Forms.Tools
             Dim btn As New Rectangle(Width - 18, 1, 17, Height - 2)
             TextRenderer.DrawText(e.Graphics, txt, Font, New Rectangle(2, 0, btn.Left - 2, Height), If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
             If Focused Then ControlPaint.DrawFocusRectangle(e.Graphics, New Rectangle(2, 2, btn.Left - 3, Height - 4))
-            If DropDownImage IsNot Nothing Then
-                e.Graphics.DrawImage(DropDownImage, btn.Left + (btn.Width - DropDownImage.Width) \ 2, btn.Top + (btn.Height - DropDownImage.Height) \ 2)
-            Else
-                ControlPaint.DrawComboButton(e.Graphics, btn, If(Enabled, ButtonState.Flat, ButtonState.Inactive))
-            End If
+            ControlPaint.DrawComboButton(e.Graphics, btn, If(Enabled, ButtonState.Flat, ButtonState.Inactive))
+            If DropDownImage IsNot Nothing Then e.Graphics.DrawImage(DropDownImage, btn.Left + (btn.Width - DropDownImage.Width) \ 2, btn.Top + (btn.Height - DropDownImage.Height) \ 2)
             If BorderStyle = BorderStyle.FixedSingle Then
                 e.Graphics.DrawRectangle(SystemPens.ControlDark, 0, 0, Width - 1, Height - 1)
             ElseIf BorderStyle = BorderStyle.Fixed3D Then
