@@ -305,6 +305,14 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Sub New()
             MyBase.New()
         End Sub
+
+        ' Mono's ToolStrip puts its items on the left whatever RightToLeft says; right-aligned items go right.
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            For Each it As ToolStripItem In Items
+                it.Alignment = If(RightToLeft = RightToLeft.Yes, ToolStripItemAlignment.Right, ToolStripItemAlignment.Left)
+            Next
+            MyBase.OnLayout(e)
+        End Sub
     End Class
 
     Public Class TabControlAdv

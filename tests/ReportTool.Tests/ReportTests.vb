@@ -90,7 +90,7 @@ Public Class ReportTests
     End Function
 
     Private Shared Function Sums(ByVal bar As Object, ByVal rt As Report) As String()
-        Return DirectCast(bar.Bars, IEnumerable).Cast(Of Object).Select(Function(b) b.Text & "=" & CDbl(rt.GroupDataTable.Rows.Find(b.Tag)("Sum"))).ToArray()
+        Return DirectCast(bar.Bars, IEnumerable).Cast(Of Object).Select(Function(b) CStr(b.Text & "=" & CDbl(rt.GroupDataTable.Rows.Find(b.Tag)("Sum")))).ToArray()
     End Function
 
     <Fact>
@@ -130,6 +130,7 @@ Public Class ReportTests
     <Fact>
     Public Sub ColumnFiltersJoinIntoTheCustomFilterThatRestrictsTheTotals()
         Dim rt As Report = Sales("amount", Report.CalcFunction.Sum)
+        rt.BuildCategoryTable()
         Dim cols = rt.FilterColumns.Cast(Of ColumnDescription).ToDictionary(Function(c) c.ColumnName)
         cols("product").Filter = "product = 'A'" : cols("product").FilterDescription = "A"
         cols("amount").Filter = "amount >= 30" : cols("amount").FilterDescription = ">= 30"
@@ -215,8 +216,10 @@ Public Class ReportTests
             GetType(cReport).GetMethod("BackgroundWorker1_RunWorkerCompleted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rep, {Nothing, New RunWorkerCompletedEventArgs(rt, Nothing, False)})
             rt.FilterDetailGrid(CInt(Group(rt, "South")("Id")))
             Using closer As New DialogCloser(Function(f)
-                                                 Dim dlg As dlgExportOptions = DirectCast(f, dlgExportOptions)
+                                                 Dim dlg As dlgExportOptions = TryCast(f, dlgExportOptions)
+                                                 If dlg Is Nothing Then Return False
                                                  dlg.txtFileNameExp.Text = file
+                                                 dlg.cb1.Checked = False
                                                  dlg.btnOK.PerformClick()
                                                  Return True
                                              End Function)
