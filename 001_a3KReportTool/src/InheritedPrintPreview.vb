@@ -6,8 +6,8 @@ Public Class InheritedPrintPreview
     Private tsb As ToolStripButton
 
     ''' <summary>
-    ''' Relies on PrintPreviewDialog keeping its toolstrip at Controls(1) and its print button
-    ''' at Items(0); if that layout differs, the DirectCast calls throw.
+    ''' Takes the ToolStrip among Controls (Windows) and its print button at Items(0). Mono's
+    ''' dialog has a ToolBar instead, whose print button 0 prints nothing: it opens our dialog.
     ''' </summary>
     Public Sub New()
         Dim button As ToolStripButton
@@ -16,7 +16,12 @@ Public Class InheritedPrintPreview
         ' Get a reference to the Toolstrip in order to 
         ' configure the Toolstrip with a customized 
         ' print button.
-        toolstrip = DirectCast(Me.Controls(1), ToolStrip)
+        toolstrip = Me.Controls.OfType(Of ToolStrip)().FirstOrDefault()
+        If toolstrip Is Nothing Then
+            Dim bar As ToolBar = Me.Controls.OfType(Of ToolBar)().First()
+            AddHandler bar.ButtonClick, Sub(s, e) If e.Button Is bar.Buttons(0) Then tsb_click(s, e)
+            Return
+        End If
 
         ' Get a reference to the standard toolstrip print 
         ' button that ships with PrintPreviewDialog.
@@ -53,6 +58,8 @@ Public Class InheritedPrintPreview
             ' The dialog has no Document attached, so only the chosen printer name is copied
             ' onto Document before printing.
             Document.PrinterSettings.PrinterName = dlg.PrinterSettings.PrinterName
+            ' Mono's preview leaves its preview controller on Document; this is the default one.
+            Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController())
             Document.Print()
         End If
     End Sub

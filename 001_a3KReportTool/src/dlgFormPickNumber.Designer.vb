@@ -57,7 +57,6 @@ Partial Class dlgFormPickNumber
         'btnOK
         '
         Me.btnOK.Appearance = Syncfusion.Windows.Forms.ButtonAppearance.Metro
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.Dock = System.Windows.Forms.DockStyle.Right
         Me.btnOK.Location = New System.Drawing.Point(247, 3)
         Me.btnOK.Name = "btnOK"

@@ -138,6 +138,8 @@ Public Class dlgFormPickNumber
                 Me.pSelectedString = String.Format(ni, "{0}>={1:#0.##} AND {0}<={2:#0.##}", New Object() {pColumnName, dt1.DoubleValue, dt2.DoubleValue})
                 pSelectedDisplayString = String.Format("{0} {1:#0.##} {2} {3:#0.##}", compareFunctions(cbCompar.SelectedIndex), dt1.DoubleValue, linkOperatorText, dt2.DoubleValue)
         End Select
+        ' Closing here, not through btnOK's own DialogResult, keeps the dialog open on refused values.
+        Me.DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
 End Class

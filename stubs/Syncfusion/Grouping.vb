@@ -135,18 +135,18 @@ Namespace Syncfusion.Grouping
     ' Sum, count and average of the values that are not null.
     Public Class DoubleAggregateSummary
         Implements ITreeTableSummary
+        Private ReadOnly m_count As Integer
         Public ReadOnly Property Sum As Double
-        Public ReadOnly Property Count As Integer
         Friend Sub New(ByVal values As IEnumerable(Of Object))
             For Each v As Object In values
                 If v Is Nothing OrElse IsDBNull(v) Then Continue For
                 Sum += Convert.ToDouble(v)
-                Count += 1
+                m_count += 1
             Next
         End Sub
         Public ReadOnly Property Average As Double
             Get
-                Return If(Count = 0, 0, Sum / Count)
+                Return If(m_count = 0, 0, Sum / m_count)
             End Get
         End Property
     End Class

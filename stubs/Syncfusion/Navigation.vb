@@ -57,7 +57,6 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public ReadOnly Property Bars As New RootBars(Me)
         Public Property AllowEditMode As Boolean
         Public Property BorderColor As Color = Color.Gray
-        Public Property Office2007ColorTheme As Office2007Theme
         Public Property ShowRootBarText As Boolean = True
         Public Event BarSelectionChanged(ByVal sender As Object, ByVal e As BarSelectionChangedEventArgs)
 
@@ -81,6 +80,16 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Sub New()
             SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
         End Sub
+
+        Private m_theme As Office2007Theme
+        Public Property Office2007ColorTheme As Office2007Theme
+            Get
+                Return m_theme
+            End Get
+            Set(ByVal value As Office2007Theme)
+                m_theme = value : Invalidate()
+            End Set
+        End Property
 
         ' Selecting another bar shows its path and raises BarSelectionChanged.
         Public Property SelectedBar As Bar

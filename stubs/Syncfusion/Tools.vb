@@ -313,6 +313,22 @@ Namespace Syncfusion.Windows.Forms.Tools
             Next
             MyBase.OnLayout(e)
         End Sub
+
+        ' Mono's system renderer leaves out BackColor, and Mono does not repaint a tool strip when it changes.
+        Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
+            Using b As New SolidBrush(BackColor)
+                e.Graphics.FillRectangle(b, ClientRectangle)
+            End Using
+        End Sub
+
+        Public Shadows Property BackColor As Color
+            Get
+                Return MyBase.BackColor
+            End Get
+            Set(ByVal value As Color)
+                MyBase.BackColor = value : Invalidate()
+            End Set
+        End Property
     End Class
 
     Public Class TabControlAdv

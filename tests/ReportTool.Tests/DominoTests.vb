@@ -11,12 +11,8 @@ Public Class DominoTests
     Private ReadOnly m_db As String = Path.Combine(m_dir, "Reports.nsf")
 
     Public Sub New()
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not File.Exists(Path.Combine(d.FullName, "stubs/Domino/Reports.nsf"))
-            d = d.Parent
-        End While
         Directory.CreateDirectory(m_dir)
-        File.Copy(Path.Combine(d.FullName, "stubs/Domino/Reports.nsf"), m_db)
+        File.Copy(SampleDatabase(), m_db)
         SharedModule.DominoConnect = New DominoConnect("local!!" & m_db)
     End Sub
 

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Reflection
 Imports a3KReportTool
 Imports NPOI.HSSF.UserModel
 
@@ -20,40 +18,6 @@ Public Class ReportTests
         Directory.Delete(m_dir, True)
     End Sub
 
-    ''' <summary>A table from "name:type[:prop=value...]" columns (S, D, T for String, Double, Date) and rows.</summary>
-    Private Shared Function Table(ByVal name As String, ByVal columns() As String, ByVal ParamArray rows()() As Object) As DataTable
-        Dim t As New DataTable(name)
-        For Each spec As String In columns
-            Dim parts() As String = spec.Split(":"c)
-            Dim c As DataColumn = t.Columns.Add(parts(0), If(parts(1) = "S", GetType(String), If(parts(1) = "D", GetType(Double), GetType(Date))))
-            For Each p As String In parts.Skip(2)
-                c.ExtendedProperties.Add(p.Split("="c)(0), p.Split("="c)(1))
-            Next
-        Next
-        For Each r As Object() In rows
-            t.Rows.Add(r)
-        Next
-        Return t
-    End Function
-
-    Private Function WriteXml(ByVal ParamArray tables() As DataTable) As String
-        Dim ds As New DataSet("report")
-        ds.Tables.AddRange(tables)
-        Dim file As String = Path.Combine(m_dir, tables(0).TableName & ".xml")
-        ds.WriteXml(file, XmlWriteMode.WriteSchema)
-        Return file
-    End Function
-
-    ''' <summary>Sales by region and product: Land's End A 100 + 50, B 30; South A 15, B 5.</summary>
-    Private Function Sales(ByVal summary As String, ByVal fn As Report.CalcFunction) As Report
-        Dim t As DataTable = Table("sales", {"region:S:cat=1:filter=1", "product:S:cat=1:filter=1", "amount:D:filter=1:format=C", "qty:D:format=F0", "d1:T"},
-            {"Land's End", "A", 100.0, 1.0, #3/1/2024#}, {"Land's End", "A", 50.0, 2.0, #3/2/2024#}, {"Land's End", "B", 30.0, 3.0, #3/3/2024#},
-            {"South", "A", 15.0, 4.0, #3/4/2024#}, {"South", "B", 5.0, 5.0, #3/5/2024#})
-        Dim rt As New Report("R1", dlgFormReport.eFormReportType.Report, WriteXml(t), False, "m3")
-        rt.InitializeReport("Sales", {"region", "product"}, summary, fn)
-        Return rt
-    End Function
-
     ''' <summary>
     ''' Processes P1, P2 (Orders) and P3 (Invoices, no steps). P1 has two Approved steps of Ann, one
     ''' of Bob and a Rejected one of Ann; P2 an Approved step of Ann and a pending step with neither
@@ -70,7 +34,7 @@ Public Class ReportTests
             {"P1", "Rejected", "Ann", Nothing, #1/7/2024#, #1/9/2024#, 5.0, 6.0, "reject"},
             {"P2", "Approved", "Ann", Nothing, #1/2/2024#, #1/3/2024#, 1.0, 1.0, "approve"},
             {"P2", Nothing, Nothing, Nothing, #1/3/2024#, Nothing, Nothing, Nothing, "wait"})
-        Dim rt As New Report("P1", dlgFormReport.eFormReportType.ProcessAnalyse, WriteXml(p, s), existSteps, "m2")
+        Dim rt As New Report("P1", dlgFormReport.eFormReportType.ProcessAnalyse, WriteXml(m_dir, p, s), existSteps, "m2")
         rt.InitializeReport("Approvals", category, summary, Report.CalcFunction.Sum)
         rt.BuildCategoryTable()
         Return rt
@@ -95,7 +59,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ReportGroupsItsRowsIntoTotalsAndBars()
-        Dim rt As Report = Sales("amount", Report.CalcFunction.Sum)
+        Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
         rt.BuildCategoryTable()
         Assert.Equal({200.0, 40, 100, 100}, Totals(Group(rt)))
         Assert.Equal({180.0, 60, 90, 90}, Totals(Group(rt, "Land's End")))
@@ -115,7 +79,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub FilterDetailGridShowsTheRowsOfTheChosenGroup()
-        Dim rt As Report = Sales("amount", Report.CalcFunction.Sum)
+        Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
         rt.BuildCategoryTable()
         Assert.Equal("Land's End / A", rt.FilterDetailGrid(CInt(Group(rt, "Land's End", "A")("Id"))))
         Assert.Equal({100.0, 50}, rt.FilterView.Cast(Of DataRowView).Select(Function(r) CDbl(r("amount"))))
@@ -129,7 +93,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ColumnFiltersJoinIntoTheCustomFilterThatRestrictsTheTotals()
-        Dim rt As Report = Sales("amount", Report.CalcFunction.Sum)
+        Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
         rt.BuildCategoryTable()
         Dim cols = rt.FilterColumns.Cast(Of ColumnDescription).ToDictionary(Function(c) c.ColumnName)
         cols("product").Filter = "product = 'A'" : cols("product").FilterDescription = "A"
@@ -153,7 +117,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub SummaryFormatFollowsTheFunctionAndTheColumn()
-        Dim rt As Report = Sales("amount", Report.CalcFunction.Sum)
+        Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
         rt.BuildCategoryTable()
         Dim summary = rt.SummaryColumns.Cast(Of ColumnDescription).ToDictionary(Function(c) c.ColumnName)
         Dim formats As New List(Of String)
@@ -208,12 +172,10 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ExportWritesTheDrilledDownDetailToExcel()
-        Dim rt As Report = Sales("amount", Report.CalcFunction.Sum)
+        Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
         rt.BuildCategoryTable()
         Dim file As String = Path.Combine(m_dir, "export.xls")
-        Using rep As New cReport
-            ' The tab's own end of loading binds the grids, the bars and the detail.
-            GetType(cReport).GetMethod("BackgroundWorker1_RunWorkerCompleted", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(rep, {Nothing, New RunWorkerCompletedEventArgs(rt, Nothing, False)})
+        Using rep As cReport = BindReport(rt)
             rt.FilterDetailGrid(CInt(Group(rt, "South")("Id")))
             Using closer As New DialogCloser(Function(f)
                                                  Dim dlg As dlgExportOptions = TryCast(f, dlgExportOptions)

@@ -8,11 +8,7 @@ Public Class StartTests
     <Fact>
     Public Sub CommandLineGivesThePathAndTheParameters()
         ClearParams()
-        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not File.Exists(Path.Combine(dir.FullName, "stubs/Domino/Reports.nsf"))
-            dir = dir.Parent
-        End While
-        Dim db As String = "local!!" & Path.Combine(dir.FullName, "stubs/Domino/Reports.nsf")
+        Dim db As String = "local!!" & SampleDatabase()
         StartModule.ReadCommandLine({db, "licenceType=2", "isProcess=1", "customerId=ACME", "evalDate=20271231", "processWorkHours=750"})
         Assert.Equal(db, SharedModule.DominoDatabasePath)
         Assert.True(SharedModule.IsProcess)
