@@ -61,6 +61,8 @@ Public Class dlgFormPickNumber
         ' Only the range choice uses the second value and its "in" label.
         Me.dt2.Visible = (Me.cbCompar.SelectedIndex = 2)
         Me.lbl2.Visible = Me.dt2.Visible
+        ' A hidden second value is cleared so checkValues ignores it.
+        If (Me.dt2.Visible = False) Then Me.dt2.NullState = True
     End Sub
 
     Private Sub dlgFormPickNumber_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

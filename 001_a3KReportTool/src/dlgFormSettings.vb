@@ -62,9 +62,11 @@ Public Class dlgFormSettings
     ''' <remarks></remarks>
     Private Sub InitTargetList()
         ' Clearing DataSource first makes the box read the ArrayList again, since an ArrayList
-        ' raises no change events. An empty list is left unbound.
+        ' raises no change events. An empty list is left unbound. A new BindingContext gives the
+        ' box a new CurrencyManager, since the old one keeps its position when the list shrank.
         listBoxTarget.DataSource = Nothing
         If targetList.Count > 0 Then
+            listBoxTarget.BindingContext = New BindingContext()
             listBoxTarget.DataSource = targetList
             listBoxTarget.ValueMember = "ColumnName"
             listBoxTarget.DisplayMember = "ColumnCaption"
@@ -77,9 +79,10 @@ Public Class dlgFormSettings
     ''' <remarks></remarks>
     Private Sub InitSourceList()
 
-        ' init List colunm box
+        ' init List colunm box (with a new BindingContext, as in InitTargetList)
         listBoxSource.DataSource = Nothing
         If sourceList.Count > 0 Then
+            listBoxSource.BindingContext = New BindingContext()
             listBoxSource.DataSource = sourceList
             listBoxSource.ValueMember = "ColumnName"
             listBoxSource.DisplayMember = "ColumnCaption"

@@ -96,6 +96,8 @@ Public Class frmMain
     End Sub
 
     Private Sub CloseReport()
+        ' Mono's TabControl throws when the page that holds the focus is removed, so the tab control takes it first.
+        Me.ActiveControl = tabReports
         If tabReports.SelectedTab IsNot Nothing Then tabReports.TabPages.Remove(tabReports.SelectedTab)
     End Sub
 

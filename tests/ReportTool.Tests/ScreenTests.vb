@@ -62,14 +62,21 @@ Public Class ScreenTests
                                              dlg.btnMoveLeft.PerformClick()
                                              dlg.btnOK.PerformClick()
                                              Assert.Equal(DialogResult.None, dlg.DialogResult)
-                                             ' product, then region after it, then region up to the top.
-                                             For Each i As Integer In {0, 0}
+                                             ' region (the last available), then product after it; product (the last
+                                             ' group) back and again after region; then product up to the top.
+                                             For Each i As Integer In {1, 0}
                                                  dlg.listBoxSource.SelectedIndex = i
                                                  dlg.btnMoveRight.PerformClick()
                                              Next
+                                             Assert.Equal({"region", "product"}, Names(dlg.listBoxTarget.Items))
+                                             dlg.listBoxTarget.SelectedIndex = 1
+                                             dlg.btnMoveLeft.PerformClick()
+                                             Assert.Equal({"product"}, Names(dlg.listBoxSource.Items))
+                                             dlg.listBoxSource.SelectedIndex = 0
+                                             dlg.btnMoveRight.PerformClick()
                                              dlg.listBoxTarget.SelectedIndex = 1
                                              dlg.btnUp.PerformClick()
-                                             Assert.Equal({"region", "product"}, Names(dlg.listBoxTarget.Items))
+                                             Assert.Equal({"product", "region"}, Names(dlg.listBoxTarget.Items))
                                              Assert.Equal(0, dlg.listBoxSource.Items.Count)
                                              dlg.cbCatSumColumn.SelectedValue = "qty"
                                              dlg.cbFunction.SelectedIndex = Report.CalcFunction.Avg
@@ -81,7 +88,7 @@ Public Class ScreenTests
             End Using
             Assert.Equal({"Report options", "Choose at least one column to group by."}, closer.Texts)
         End Using
-        Assert.Equal({"region", "product"}, Names(rt.CurrentGroups))
+        Assert.Equal({"product", "region"}, Names(rt.CurrentGroups))
         Assert.Empty(rt.UnSelectedGroups)
         Assert.Equal("qty", rt.CurrentSummaryColumn.ColumnName)
         Assert.Equal(Report.CalcFunction.Avg, rt.currentFunction)
@@ -100,14 +107,15 @@ Public Class ScreenTests
                                                  End With
                                              ElseIf TypeOf f Is dlgFormPickNumber Then
                                                  With DirectCast(f, dlgFormPickNumber)
-                                                     ' Between 50 and 20 is refused; then from 30.
+                                                     ' Between 50 and 20 is refused; then from 30 (the hidden 20 no longer counts).
                                                      .cbCompar.SelectedIndex = 2
                                                      .dt1.DoubleValue = 50 : .dt2.DoubleValue = 20
                                                      .btnOK.PerformClick()
                                                      Assert.Equal(DialogResult.None, .DialogResult)
                                                      .cbCompar.SelectedIndex = 0
-                                                     .dt1.DoubleValue = 30 : .dt2.NullState = True
+                                                     .dt1.DoubleValue = 30
                                                      .btnOK.PerformClick()
+                                                     Assert.Equal(DialogResult.OK, .DialogResult)
                                                  End With
                                              ElseIf TypeOf f Is dlgFormPickDate Then
                                                  With DirectCast(f, dlgFormPickDate)
