@@ -245,6 +245,35 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub CloseRemovesTheCurrentTabWhileAControlInItHasTheFocus()
+        Dim db As String = Path.Combine(m_dir, "Reports.nsf")
+        File.Copy(SampleDatabase(), db)
+        SharedModule.DominoConnect = New DominoConnect("local!!" & db)
+        Using closer As New DialogCloser(Function(f)
+                                             Dim dlg As dlgFormReport = TryCast(f, dlgFormReport)
+                                             If dlg Is Nothing Then Return False
+                                             dlg.lvPorocila.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Invoices by region").Selected = True
+                                             dlg.btnOK.PerformClick()
+                                             Return True
+                                         End Function), main As New frmMain
+            main.Show()
+            Dim reps As cReport() = {main.OpenReport(dlgFormReport.eFormReportType.Report), main.OpenReport(dlgFormReport.eFormReportType.Report)}
+            Dim tabs As TabControl = main.Controls.OfType(Of TabControl).Single()
+            Dim closeItem As ToolStripItem = CType(main.MainMenuStrip.Items(0), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "Close")
+            Dim until As Date = Now.AddSeconds(30)
+            While reps.Any(Function(r) Not r.m_IsFullInit) AndAlso Now < until
+                Application.DoEvents()
+            End While
+            For Each left As Integer In {1, 0}
+                main.ActiveControl = CType(tabs.SelectedTab.Controls(0), cReport).gridDetail
+                closeItem.PerformClick()
+                main.Refresh()
+                Assert.Equal(left, tabs.TabCount)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GroupDoubleClickGoesDownALevelAndTheBarBackUp()
         ' R01 to R13 with amounts 1 to 13, R14 with A 10 and B 4: 14 groups at the top.
         Dim rows = Enumerable.Range(1, 13).Select(Function(i) New Object() {"R" & i.ToString("00"), "A", CDbl(i)}).Concat({New Object() {"R14", "A", 10.0}, New Object() {"R14", "B", 4.0}}).ToArray()
