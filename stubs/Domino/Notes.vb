@@ -34,6 +34,8 @@ End Class
 
 Public Class NotesDatabase
     Private ReadOnly m_path As String
+    ' The report runs (one BackgroundWorker a tab) and the UI thread use the file at once.
+    Private Shared ReadOnly m_fileLock As New Object
 
     Friend Sub New(ByVal filePath As String)
         m_path = filePath
@@ -60,18 +62,22 @@ Public Class NotesDatabase
 
     ''' <summary>The documents as the file holds them now (fresh copies).</summary>
     Friend Function Documents() As List(Of NotesDocument)
-        Return (From e In XDocument.Load(m_path).Root.Elements("document") Select New NotesDocument(Me, e)).ToList
+        SyncLock m_fileLock
+            Return (From e In XDocument.Load(m_path).Root.Elements("document") Select New NotesDocument(Me, e)).ToList
+        End SyncLock
     End Function
 
     ''' <summary>Writes a document into the file in place of the stored one with its note ID; a
     ''' new document gets the next free note ID.</summary>
     Friend Sub Store(ByVal doc As XElement)
-        Dim x As XDocument = XDocument.Load(m_path)
-        Dim stored = x.Root.Elements("document")
-        If doc.@noteid Is Nothing Then doc.@noteid = Hex(stored.Max(Function(e) Convert.ToInt32(e.@noteid, 16)) + 4)
-        stored.Where(Function(e) e.@noteid = doc.@noteid).Remove()
-        x.Root.Add(New XElement(doc))
-        x.Save(m_path)
+        SyncLock m_fileLock
+            Dim x As XDocument = XDocument.Load(m_path)
+            Dim stored = x.Root.Elements("document")
+            If doc.@noteid Is Nothing Then doc.@noteid = Hex(stored.Max(Function(e) Convert.ToInt32(e.@noteid, 16)) + 4)
+            stored.Where(Function(e) e.@noteid = doc.@noteid).Remove()
+            x.Root.Add(New XElement(doc))
+            x.Save(m_path)
+        End SyncLock
     End Sub
 
 End Class
