@@ -52,11 +52,12 @@ Public Class InheritedPrintPreview
     ''' </summary>
     Private Sub tsb_click(ByVal sender As Object, ByVal e As EventArgs)
         Dim dlg As PrintDialog = New PrintDialog()
+        ' The dialog works on Document's own settings, so the chosen copies and other settings
+        ' print too.
+        dlg.Document = Document
 
         ' Display the PrintDialog.
         If dlg.ShowDialog() = DialogResult.OK Then
-            ' The dialog has no Document attached, so only the chosen printer name is copied
-            ' onto Document before printing.
             Document.PrinterSettings.PrinterName = dlg.PrinterSettings.PrinterName
             ' Mono's preview leaves its preview controller on Document; this is the default one.
             Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController())

@@ -987,6 +987,7 @@ Public Class Report
         Else
             formatstring = GetFormatForColumn(CType(m_groups(m_groups.Count - topLevel - 1), ColumnDescription).ColumnName)
             dr.Item("Description") = String.Format("{0:" & formatstring & "}", g.Category)
+            dr.Item("Category") = g.Category
         End If
 
         ' Sum and Avg come from the double aggregate. For the count measure, Sum is the record
@@ -1085,6 +1086,7 @@ Public Class Report
             col = m_groupDataTable.Columns.Add("PAll", System.Type.GetType("System.Double"))
             col = m_groupDataTable.Columns.Add("PGroup", System.Type.GetType("System.Double"))
             col = m_groupDataTable.Columns.Add("ParentId", System.Type.GetType("System.Int32"))
+            col = m_groupDataTable.Columns.Add("Category", System.Type.GetType("System.Object"))
 
             m_groupDataTable.PrimaryKey = New DataColumn() {m_groupDataTable.Columns("Id")}
         Else
@@ -1095,7 +1097,8 @@ Public Class Report
     ''' <summary>
     ''' String values are quoted with apostrophes doubled for the DataView expression syntax. A date
     ''' matches the whole day, from d up to the next midnight. For example, 3 March gives &gt;=
-    ''' #03/03/yyyy# and &lt; #03/04/yyyy#. Any other type gives an empty condition.
+    ''' #03/03/yyyy# and &lt; #03/04/yyyy#. A Double is compared with its round-trip invariant text,
+    ''' and a null with IS NULL. Any other type gives an empty condition.
     ''' </summary>
     Private Function BuildFilterString(ByVal column As String, ByVal value As Object) As String
         If TypeOf value Is String Then
@@ -1105,6 +1108,10 @@ Public Class Report
             ' In a custom format, "/" is the culture's date separator, which some cultures render
             ' as ".". This puts back the "/" that the # literal needs.
             Return String.Format("[{0}]>=#{1:MM/dd/yyyy}# and [{0}]< #{2:MM/dd/yyyy}#", column, d, d.AddDays(1)).Replace(".", "/")
+        ElseIf TypeOf value Is Double Then
+            Return String.Format(Globalization.CultureInfo.InvariantCulture, "[{0}]={1:R}", column, value)
+        ElseIf IsDBNull(value) Then
+            Return String.Format("[{0}] IS NULL", column)
         Else
             Return ""
         End If
@@ -1140,7 +1147,7 @@ Public Class Report
             ' m_groups(1).
             Dim subLevelDescription As String = CStr(m_groupDataTable.Rows.Find(parentIds(CShort(level - i))).Item("Description"))
             newFilter = newFilter + IIf(newFilter = "", "", " AND ") & _
-                                    BuildFilterString(CType(m_groups(i), ColumnDescription).ColumnName, subLevelDescription)
+                                    BuildFilterString(CType(m_groups(i), ColumnDescription).ColumnName, m_groupDataTable.Rows.Find(parentIds(CShort(level - i))).Item("Category"))
 
             strFilterDescription = strFilterDescription + IIf(strFilterDescription = "", subLevelDescription, " / " & subLevelDescription)
         Next

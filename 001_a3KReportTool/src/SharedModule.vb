@@ -37,13 +37,14 @@ Module SharedModule
     End Sub
 
     Public Function RTMessageBox(ByVal message As String, ByVal caption As String, ByVal buttons As MessageBoxButtons, ByVal icon As MessageBoxIcon) As DialogResult
-        Dim fm As New dlgFormMessage
-        fm.msgButtons = buttons
-        fm.msgIcon = icon
-        fm.msgString = message
-        fm.msgCaption = caption
+        Using fm As New dlgFormMessage
+            fm.msgButtons = buttons
+            fm.msgIcon = icon
+            fm.msgString = message
+            fm.msgCaption = caption
 
-        Return fm.ShowDialog
+            Return fm.ShowDialog
+        End Using
     End Function
 
     Public Function NullValueToBlank(ByVal value As Object) As String

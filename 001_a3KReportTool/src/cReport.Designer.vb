@@ -59,15 +59,15 @@ Partial Class cReport
         Me.gpControlTop = New Syncfusion.Windows.Forms.Tools.GradientPanel
         Me.filterLink = New System.Windows.Forms.LinkLabel
         Me.lblReport = New System.Windows.Forms.Label
-        Me.cmCalcFunction = New Syncfusion.Windows.Forms.Tools.ContextMenuStripEx
+        Me.cmCalcFunction = New Syncfusion.Windows.Forms.Tools.ContextMenuStripEx(Me.components)
         Me.mnuSum = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuAvg = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPAll = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPGroup = New System.Windows.Forms.ToolStripMenuItem
-        Me.cmGridDetail = New Syncfusion.Windows.Forms.Tools.ContextMenuStripEx
+        Me.cmGridDetail = New Syncfusion.Windows.Forms.Tools.ContextMenuStripEx(Me.components)
         Me.tsmAddColumn = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmDeleteColumn = New System.Windows.Forms.ToolStripMenuItem
-        Me.cmGraphOstalo = New Syncfusion.Windows.Forms.Tools.ContextMenuStripEx
+        Me.cmGraphOstalo = New Syncfusion.Windows.Forms.Tools.ContextMenuStripEx(Me.components)
         Me.timerKeydown = New System.Windows.Forms.Timer(Me.components)
         CType(Me.gpControl, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gpControl.SuspendLayout()

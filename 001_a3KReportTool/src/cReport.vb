@@ -421,6 +421,8 @@ Partial Public Class cReport
         ChartControl1.ResumeLayout()
         ChartControl1.Refresh()
         handleME = True
+        ' One handler at a time: drawChart runs on every navigation, sort and function change.
+        RemoveHandler ChartControl1.ChartRegionMouseEnter, AddressOf ChartControl1_ChartRegionMouseEnter
         AddHandler ChartControl1.ChartRegionMouseEnter, AddressOf ChartControl1_ChartRegionMouseEnter
     End Sub
     Private Sub Legend_FilterItems(ByVal sender As System.Object, ByVal e As Syncfusion.Windows.Forms.Chart.ChartLegendFilterItemsEventArgs)
@@ -657,14 +659,14 @@ Partial Public Class cReport
             Case "m1"
                 Dim hOut As Double = value / WorkHours
                 Dim d0 As Integer = Fix(hOut)
-                Dim h0 As Integer = (hOut - d0) * WorkHours
+                Dim h0 As Integer = Fix((hOut - d0) * WorkHours)
 
                 Return String.Format("{0}d {1}h", d0, h0)
             Case "m2"
                 Return String.Format("{0:#0.00}h", value)
             Case "m3"
                 Dim d0 As Integer = Fix(value)
-                Dim h0 As Integer = (value - d0) * 60
+                Dim h0 As Integer = Fix((value - d0) * 60)
 
                 Return String.Format("{0}h {1}min", d0, h0)
             Case Else
@@ -782,7 +784,7 @@ Partial Public Class cReport
             Case Else
                 gridDetail.GridVisualStyles = GridVisualStyles.Office2007Black
                 gridGroups.GridVisualStyles = GridVisualStyles.Office2007Black
-                NavigationView1.Office2007ColorTheme = Office2007Theme.Silver
+                NavigationView1.Office2007ColorTheme = Office2007Theme.Black
 
         End Select
         tsGraph.BackColor = whBackColor
@@ -933,6 +935,15 @@ Partial Public Class cReport
             Next
         End With
 
+        ' A summarized column that is hidden in the detail grid gets its own column after the shown ones.
+        For Each colDesc As ColumnDescription In m_report.SummaryColumns
+            If colDesc.SummaryFunction >= 0 AndAlso colDesc.ColumnName <> "_ac" AndAlso Not exIndex.ContainsKey(colDesc.ColumnName) Then
+                exIndex.Add(colDesc.ColumnName, exCounter)
+                sheet.SetText(1, exCounter, colDesc.ColumnCaption)
+                exCounter += 1
+            End If
+        Next
+
         For Each colDesc As ColumnDescription In m_report.SummaryColumns
             If colDesc.SummaryFunction >= 0 Then
                 If colDesc.ColumnName <> "_ac" Then
@@ -1074,7 +1085,7 @@ Partial Public Class cReport
 
 
     Private Sub ExportDetailGrid(ByVal fileName As String)
-        Dim startRow As Short = 2
+        Dim startRow As Integer = 2
         exIndex = New Hashtable
         exCounter = 1
 
@@ -1200,7 +1211,8 @@ Partial Public Class cReport
                 Dim colIndex As Integer = .Binder.FieldToColIndex(.Binder.InternalColumns.IndexOf(.Binder.InternalColumns("l1")))
 
                 Dim uri As String = .Item(e.RowIndex, colIndex).CellValue
-                If uri <> "" Then
+                ' Row 0 is the header, whose value is the column caption, not a link.
+                If uri <> "" AndAlso e.RowIndex > 0 Then
                     Process.Start(uri)
                 End If
             End If

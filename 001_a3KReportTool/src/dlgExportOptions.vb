@@ -117,15 +117,16 @@ Public Class dlgExportOptions
     End Sub
 
     Private Sub ButtonEditChildButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonEditChildButton1.Click
-        Dim dlg As New SaveFileDialog
-        dlg.Filter = "Files(*.xls)|*.xls"
-        dlg.DefaultExt = ".xls"
-        dlg.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
-        dlg.FileName = txtFileNameExp.Text
+        Using dlg As New SaveFileDialog
+            dlg.Filter = "Files(*.xls)|*.xls"
+            dlg.DefaultExt = ".xls"
+            dlg.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+            dlg.FileName = txtFileNameExp.Text
 
-        If dlg.ShowDialog() = DialogResult.OK Then
-            txtFileNameExp.Text = dlg.FileName
-        End If
+            If dlg.ShowDialog() = DialogResult.OK Then
+                txtFileNameExp.Text = dlg.FileName
+            End If
+        End Using
     End Sub
 
     Private Sub rb1_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rb1.CheckChanged

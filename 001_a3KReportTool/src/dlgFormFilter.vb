@@ -107,6 +107,7 @@ Public Class dlgFormFilter
                 C.Filter = F.SelectedString
                 GridDataBoundGrid1.Refresh()
             End If
+            F.Dispose()
         ElseIf T Is GetType(Date) Then
 
             Dim MinDate As Date
@@ -124,6 +125,7 @@ Public Class dlgFormFilter
                 C.FilterDescription = CStr(F.SelectedStringDisplayFormated)
                 GridDataBoundGrid1.Refresh()
             End If
+            F.Dispose()
         ElseIf T Is GetType(Double) Or T Is GetType(Integer) Then
             Dim F As dlgFormPickNumber
             Dim MinNumber, MaxNumber As Double
@@ -139,6 +141,7 @@ Public Class dlgFormFilter
                 C.FilterDescription = CStr(F.SelectedStringDisplayFormated)
                 GridDataBoundGrid1.Refresh()
             End If
+            F.Dispose()
         End If
 
     End Sub

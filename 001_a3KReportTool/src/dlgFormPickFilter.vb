@@ -54,11 +54,12 @@ Public Class dlgFormPickFilter
         If pSelectedString = "" Then Exit Sub
 
         'Matching theo format 'item1','itemwe','item@#l' => trong day se la item1, itemwe, item@#l
-        Dim myRegex As New System.Text.RegularExpressions.Regex("(?<=\')\w.*?(?=\')")
+        ' Each quoted value, with its doubled quotes made single again: 'O''Hara' gives O'Hara.
+        Dim myRegex As New System.Text.RegularExpressions.Regex("'((?:[^']|'')*)'")
         Dim aMatch As System.Text.RegularExpressions.Match
         'dung foreach de quet time enhancement, neu khong dung thi neu co ban ghi chon dc, ko thoat ra duoc
         For Each aMatch In myRegex.Matches(pSelectedString)
-            ListBox1.SelectedItems.Add(aMatch.Value)
+            ListBox1.SelectedItems.Add(aMatch.Groups(1).Value.Replace("''", "'"))
         Next
     End Sub
 

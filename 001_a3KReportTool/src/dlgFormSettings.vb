@@ -283,7 +283,8 @@ Public Class dlgFormSettings
         If targetList.Count = 0 Then
             MsgBox(My.Resources.RT_FSET_TXT0001, MsgBoxStyle.Exclamation)
         Else
-            m_report.CurrentSummaryColumn = CType(cbCatSumColumn.SelectedItem, ColumnDescription)
+            ' With no selection (the current column is not in the list) the current column stays.
+            If cbCatSumColumn.SelectedItem IsNot Nothing Then m_report.CurrentSummaryColumn = CType(cbCatSumColumn.SelectedItem, ColumnDescription)
             m_report.currentFunction = cbFunction.SelectedIndex
             ' group
             m_report.CurrentGroups.Clear()

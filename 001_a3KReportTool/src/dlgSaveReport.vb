@@ -27,6 +27,8 @@ Public Class dlgSaveReport
     Private Sub dlgSaveReport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' All captions come from resources here; the designer sets no text on these controls.
         Me.LoadComponentsString()
+        ' OK starts as the name given before Load allows: disabled for an empty name.
+        txtReportName_TextChanged(Me.txtReportName, EventArgs.Empty)
     End Sub
 
 End Class

@@ -313,7 +313,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             If menu.Items.Count > 0 Then menu.Show(View, cell.Left, cell.Bottom)
         End Sub
 
-        Private Sub View_CellMouseDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles View.CellMouseDoubleClick
+        Private Sub View_CellMouseDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles View.CellMouseDoubleClick, View.ColumnHeaderMouseDoubleClick
             RaiseEvent CellDoubleClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, GridCol(e.ColumnIndex), GridMouseArgs(e)))
         End Sub
 

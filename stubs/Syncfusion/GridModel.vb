@@ -68,6 +68,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim col As GridBoundColumn = Binder.InternalColumns(field)
             If rowIndex = 0 Then
                 style.Text = If(String.IsNullOrEmpty(col.HeaderText), col.MappingName, col.HeaderText)
+                style.CellValue = style.Text
             ElseIf col.Descriptor IsNot Nothing AndAlso rowIndex <= RowCount Then
                 style.CellValue = col.Descriptor.GetValue(Binder.List(rowIndex - 1))
                 style.CellValueType = If(col.StyleInfo.CellValueType, col.Descriptor.PropertyType)

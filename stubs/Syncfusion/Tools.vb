@@ -291,6 +291,11 @@ Namespace Syncfusion.Windows.Forms.Tools
 
     Public Class ContextMenuStripEx
         Inherits ContextMenuStrip
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal container As System.ComponentModel.IContainer)
+            MyBase.New(container)
+        End Sub
     End Class
 
     Public Class ToolStripEx

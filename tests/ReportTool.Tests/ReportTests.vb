@@ -89,6 +89,15 @@ Public Class ReportTests
         Assert.Equal(5, rt.FilterView.Count)
         Assert.Equal("region", rt.CurrentGroupColumnsCaptions)
         Assert.Throws(Of ApplicationException)(Function() rt.FilterDetailGrid(999))
+
+        ' A date group with a time of day takes its whole day, and a rounded number its own value.
+        rt = New Report("R2", dlgFormReport.eFormReportType.Report, WriteXml(m_dir, Table("times", {"d1:T:cat=1", "amount:D:cat=1:format=F0"},
+            {#3/1/2024 10:30:00 AM#, 12.4}, {#3/1/2024 10:30:00 AM#, 12.6}, {#3/2/2024#, 12.4})), False, "m3")
+        rt.InitializeReport("Times", {"d1", "amount"}, "amount", Report.CalcFunction.Sum)
+        rt.BuildCategoryTable()
+        Dim day As String = #3/1/2024#.ToShortDateString()
+        Assert.Equal(day & " / 12", rt.FilterDetailGrid(CInt(Group(rt, day, "12")("Id"))))
+        Assert.Equal({12.4}, rt.FilterView.Cast(Of DataRowView).Select(Function(r) CDbl(r("amount"))))
     End Sub
 
     <Fact>
@@ -170,6 +179,21 @@ Public Class ReportTests
         Assert.Equal("m2", rt.GetFormatForSummaryColumn())
     End Sub
 
+    ''' <summary>Exports the tab's detail rows through the export dialog (detail only, not opened) into file.</summary>
+    Private Shared Sub ExportDetail(ByVal rep As cReport, ByVal file As String)
+        Using closer As New DialogCloser(Function(f)
+                                             Dim dlg As dlgExportOptions = TryCast(f, dlgExportOptions)
+                                             If dlg Is Nothing Then Return False
+                                             dlg.txtFileNameExp.Text = file
+                                             dlg.cb1.Checked = False
+                                             dlg.btnOK.PerformClick()
+                                             Return True
+                                         End Function)
+            rep.Export()
+            Assert.Equal({"Export to Excel"}, closer.Texts)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ExportWritesTheDrilledDownDetailToExcel()
         Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
@@ -177,17 +201,7 @@ Public Class ReportTests
         Dim file As String = Path.Combine(m_dir, "export.xls")
         Using rep As cReport = BindReport(rt)
             rt.FilterDetailGrid(CInt(Group(rt, "South")("Id")))
-            Using closer As New DialogCloser(Function(f)
-                                                 Dim dlg As dlgExportOptions = TryCast(f, dlgExportOptions)
-                                                 If dlg Is Nothing Then Return False
-                                                 dlg.txtFileNameExp.Text = file
-                                                 dlg.cb1.Checked = False
-                                                 dlg.btnOK.PerformClick()
-                                                 Return True
-                                             End Function)
-                rep.Export()
-                Assert.Equal({"Export to Excel"}, closer.Texts)
-            End Using
+            ExportDetail(rep, file)
         End Using
         Using fs As New FileStream(file, FileMode.Open)
             Dim sheet = New HSSFWorkbook(fs).GetSheetAt(0)
@@ -195,6 +209,21 @@ Public Class ReportTests
             Assert.Equal(15.0, sheet.GetRow(1).GetCell(2).NumericCellValue)
             Assert.Equal(#3/5/2024#, CDate(sheet.GetRow(2).GetCell(4).DateCellValue))
             Assert.Null(sheet.GetRow(3))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesMoreDetailRowsThanAShortCounts()
+        Dim rows = Enumerable.Range(1, 33000).Select(Function(i) New Object() {"R" & (i Mod 3), CDbl(i)}).ToArray()
+        Dim rt As New Report("R1", dlgFormReport.eFormReportType.Report, WriteXml(m_dir, Table("many", {"region:S:cat=1", "amount:D"}, rows)), False, "m3")
+        rt.InitializeReport("Many", {"region"}, "amount", Report.CalcFunction.Sum)
+        rt.BuildCategoryTable()
+        Dim file As String = Path.Combine(m_dir, "many.xls")
+        Using rep As cReport = BindReport(rt)
+            ExportDetail(rep, file)
+        End Using
+        Using fs As New FileStream(file, FileMode.Open)
+            Assert.Equal(33000.0, New HSSFWorkbook(fs).GetSheetAt(0).GetRow(33000).GetCell(1).NumericCellValue)
         End Using
     End Sub
 

@@ -31,7 +31,7 @@ Public Class ScreenTests
         Dim view As DataGridView = grid.Controls.OfType(Of DataGridView).Single()
         grid.CurrentCell.Activate(row, col)
         Dim e As New DataGridViewCellMouseEventArgs(col - 1, row - 1, view.Columns(col - 1).Width - 3, 3, New MouseEventArgs(button, clicks, 0, 0, 0))
-        Dim name As String = If(row = 0, "OnColumnHeaderMouseClick", If(clicks = 2, "OnCellMouseDoubleClick", "OnCellMouseClick"))
+        Dim name As String = If(row = 0, "OnColumnHeader", "OnCell") & If(clicks = 2, "MouseDoubleClick", "MouseClick")
         GetType(DataGridView).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view, {e})
     End Sub
 
@@ -102,6 +102,8 @@ Public Class ScreenTests
         Using closer As New DialogCloser(Function(f)
                                              If TypeOf f Is dlgFormPickFilter Then
                                                  With DirectCast(f, dlgFormPickFilter)
+                                                     ' Reopened, the picker selects the value picked before.
+                                                     If cols("region").Filter <> "" Then Assert.Equal({"Land's End"}, .ListBox1.SelectedItems.Cast(Of String))
                                                      .ListBox1.SelectedItem = "Land's End"
                                                      .btnOK.PerformClick()
                                                  End With
@@ -130,7 +132,7 @@ Public Class ScreenTests
                                              ElseIf TypeOf f Is dlgFormFilter Then
                                                  With DirectCast(f, dlgFormFilter)
                                                      ' The filter cells' buttons of region, amount and d1 (rows 1, 3, 4).
-                                                     For Each row As Integer In {1, 3, 4}
+                                                     For Each row As Integer In {1, 1, 3, 4}
                                                          ClickCell(.GridDataBoundGrid1, row, 4)
                                                      Next
                                                      Assert.Equal("region IN ('Land''s End')", cols("region").Filter)
@@ -149,7 +151,7 @@ Public Class ScreenTests
             Using dlg As New dlgFormFilter(rt)
                 Assert.Equal(DialogResult.OK, dlg.ShowDialog())
             End Using
-            Assert.Equal({"Report options", "Select filter values", "Select filter values", "Select filter values"}, closer.Texts)
+            Assert.Equal({"Report options", "Select filter values", "Select filter values", "Select filter values", "Select filter values"}, closer.Texts)
         End Using
         Assert.Equal({"", ""}, {cols("region").Filter, cols("region").FilterDescription})
         Assert.Equal({"amount>=30", "from 30"}, {cols("amount").Filter, cols("amount").FilterDescription})
@@ -166,7 +168,7 @@ Public Class ScreenTests
             Using closer As New DialogCloser(Function(f)
                                                  Dim dlg As dlgExportOptions = TryCast(f, dlgExportOptions)
                                                  If dlg Is Nothing Then Return False
-                                                 CType(If(files.Count = 0, dlg.rb2, dlg.rb3), RadioButton).Checked = True
+                                                 CType(If(files.Count = 1, dlg.rb3, dlg.rb2), RadioButton).Checked = True
                                                  Assert.True(dlg.GridDataBoundGrid1.Visible)
                                                  ' Count and amount summed, qty averaged: the drop-down's function table gives the Ids.
                                                  Dim fns As DataTable = dlg.GridDataBoundGrid1.DataBoundGridModel.ColStyles(5).DataSource
@@ -184,6 +186,10 @@ Public Class ScreenTests
                                              End Function)
                 rep.Export()
                 rep.Export()
+                ' Details with summary again, with the averaged qty removed from the detail grid.
+                ClickCell(rep.gridDetail, 0, 4, button:=MouseButtons.Right)
+                rep.tsmDeleteColumn.PerformClick()
+                rep.Export()
             End Using
         End Using
         ' Details with summary: each group's totals above its groups or rows.
@@ -193,6 +199,9 @@ Public Class ScreenTests
         ' Groups with summary: the totals only.
         Assert.Equal({"|amount (Sum)|qty (Average)|Count (Sum)", "Overview|200|3|5", "Land's End|180|2|3", "A|150|1.5|2", "B|30|3|1", "South|20|4.5|2", "A|15|4|1", "B|5|5|1"},
                      Sheet(files(1), 0, 1, 2, 3))
+        ' The hidden summarized column comes after the shown ones.
+        Assert.Equal({"|amount (Sum)|d1|qty (Average)|Count (Sum)", "Overview|200||3|5", "Land's End|180||2|3", "A|150||1.5|2", "|100|45352|1|"},
+                     Sheet(files(2), 0, 3, 4, 5, 6).Take(5))
     End Sub
 
     <Fact>
@@ -296,6 +305,35 @@ Public Class ScreenTests
 
             rep.NavigationView1.SelectedBar = rep.NavigationView1.SelectedBars(0)
             Assert.Equal(top, shown())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveDialogEnablesOKOnlyForAName()
+        Dim rt As Report = Sales(m_dir, "amount", Report.CalcFunction.Sum)
+        rt.ReportName = ""
+        rt.BuildCategoryTable()
+        Dim enabled As New List(Of Boolean)
+        Using rep As cReport = BindReport(rt), closer As New DialogCloser(Function(f)
+                                                                                Dim dlg As dlgSaveReport = DirectCast(f, dlgSaveReport)
+                                                                                enabled.Add(dlg.btnOK.Enabled)
+                                                                                dlg.txtReportName.Text = "Mine"
+                                                                                enabled.Add(dlg.btnOK.Enabled)
+                                                                                Return False
+                                                                            End Function)
+            rep.SaveReport()
+        End Using
+        Assert.Equal({False, True}, enabled)
+    End Sub
+
+    <Fact>
+    Public Sub HeaderDoubleClickOpensNoLink()
+        Dim rt As New Report("R1", dlgFormReport.eFormReportType.Report, WriteXml(m_dir, Table("links", {"region:S:cat=1", "l1:S"}, {"North", "notes://server/db/1"})), False, "m3")
+        rt.InitializeReport("Links", {"region"}, "", Report.CalcFunction.Sum)
+        rt.BuildCategoryTable()
+        Using rep As cReport = BindReport(rt)
+            ' The header's value is the column's caption, which is no link to start.
+            ClickCell(rep.gridDetail, 0, 1, 2)
         End Using
     End Sub
 
