@@ -40,7 +40,7 @@ Partial Public Class cReport
 
     Private ReadOnly Property DisplayFunctionTitle() As String
         Get
-            Return String.Format("({0})", m_report.FunctionsTitles(m_report.currentFunction))
+            Return String.Format("({0})", Report.FunctionsTitles(m_report.currentFunction))
         End Get
     End Property
 
@@ -297,7 +297,7 @@ Partial Public Class cReport
         Me.gridGroups.ResumeLayout()
     End Sub
 
-    Private Sub GridDataBoundGrid1_CellClick(ByVal sender As System.Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCellClickEventArgs) Handles gridGroups.CellClick
+    Private Sub gridGroups_CellClick(ByVal sender As System.Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCellClickEventArgs) Handles gridGroups.CellClick
         If e.MouseEventArgs.Button = System.Windows.Forms.MouseButtons.Right AndAlso e.RowIndex = 0 AndAlso e.ColIndex = 2 Then
             cmCalcFunction.Show(DirectCast(sender, Control), e.MouseEventArgs.Location)
             e.Cancel = True
@@ -308,7 +308,7 @@ Partial Public Class cReport
         End If
     End Sub
 
-    Private Sub GridDataBoundGrid1_CellDoubleClick(ByVal sender As Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCellClickEventArgs) Handles gridGroups.CellDoubleClick
+    Private Sub gridGroups_CellDoubleClick(ByVal sender As Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCellClickEventArgs) Handles gridGroups.CellDoubleClick
         If e.RowIndex > 0 Then
             If gridGroups.Binder.CurrentPosition >= 0 Then
                 Dim id As Integer = m_viewGroups(gridGroups.Binder.CurrentPosition).Item(0)
@@ -337,11 +337,11 @@ Partial Public Class cReport
     Private Sub gridGroups_CellMouseHoverEnter(ByVal sender As Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCellMouseEventArgs) Handles gridGroups.CellMouseHover, gridGroups.CellMouseHoverEnter
     End Sub
 
-    Private Sub GridDataBoundGrid1_CurrentCellActivating(ByVal sender As System.Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCurrentCellActivatingEventArgs) Handles gridGroups.CurrentCellActivating, gridDetail.CurrentCellActivating
+    Private Sub Grid_CurrentCellActivating(ByVal sender As System.Object, ByVal e As Global.Syncfusion.Windows.Forms.Grid.GridCurrentCellActivatingEventArgs) Handles gridGroups.CurrentCellActivating, gridDetail.CurrentCellActivating
         e.ColIndex = 0
     End Sub
 
-    Private Sub GridDataBoundGrid1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridGroups.Resize
+    Private Sub gridGroups_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridGroups.Resize
         If m_IsFullInit Then
             FormatGroupGrid()
         End If
@@ -404,7 +404,7 @@ Partial Public Class cReport
             ser.Style.HighlightInterior = New Syncfusion.Drawing.BrushInfo(System.Drawing.Color.LightBlue)
             ChartControl1.Series.Add(ser)
             InitChart()
-            AddHandler ChartControl1.Series(0).PrepareStyle, AddressOf Form1_PrepareStyle
+            AddHandler ChartControl1.Series(0).PrepareStyle, AddressOf Series_PrepareStyle
             ChartControl1.Legend.ShowSymbol = True
 
 
@@ -439,7 +439,7 @@ Partial Public Class cReport
 
     End Sub
 
-    Private Sub Form1_PrepareStyle(ByVal sender As Object, ByVal args As ChartPrepareStyleInfoEventArgs)
+    Private Sub Series_PrepareStyle(ByVal sender As Object, ByVal args As ChartPrepareStyleInfoEventArgs)
         Dim series As ChartSeries = TryCast(sender, ChartSeries)
         If Not series Is Nothing Then
             args.Style.Border.Width = 0.1

@@ -39,7 +39,7 @@ Public Class dlgExportOptions
         btnCancel.Text = My.Resources.RT_COMM_BTN_CANCEL
     End Sub
 
-    Private Sub dlgFormFilter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgExportOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.SuspendLayout()
 
         LoadComponentsString()

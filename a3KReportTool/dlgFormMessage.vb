@@ -107,7 +107,7 @@ Public Class dlgFormMessage
     ''' Changing them later has no effect, and reusing one instance would add a second set of
     ''' buttons.
     ''' </summary>
-    Private Sub dlgFormAppOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgFormMessage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         drawIcon()
         drawButtons()
         Me.Text = msgCaption

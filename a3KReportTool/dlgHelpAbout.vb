@@ -12,7 +12,7 @@ Public Class dlgHelpAbout
 
     End Sub
 
-    Private Sub dlgFormReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgHelpAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         btnOK.Text = My.Resources.RT_COMM_BTN_OK
 
         lblProduct.Text = My.Application.Info.ProductName

@@ -96,15 +96,15 @@ Partial Public Class printGridReport
 
         End Select
 
-        Dim tabelaWidth As Integer
-        tabelaWidth = Me.grid.Model.RowHeights.GetTotal(0, Me.grid.Model.RowCount)
+        Dim tabelaHeight As Integer
+        tabelaHeight = Me.grid.Model.RowHeights.GetTotal(0, Me.grid.Model.RowCount)
         Dim gridRect As Rectangle
         ' Part 0 and odd parts go in the left column, and even parts above 0 in the right column,
         ' which starts one body width plus two margins in.
         If indeks = 0 OrElse indeks Mod 2 = 1 Then
-            gridRect = New Rectangle(Me.m_rectPrintArea.Left, Me.m_rectPrintArea.Top + Me.m_HeaderHeight, Me.m_BodyWidth, tabelaWidth)
+            gridRect = New Rectangle(Me.m_rectPrintArea.Left, Me.m_rectPrintArea.Top + Me.m_HeaderHeight, Me.m_BodyWidth, tabelaHeight)
         Else
-            gridRect = New Rectangle(Me.m_rectPrintArea.Left + Me.m_BodyWidth + 2 * Me.m_InternalMargin, Me.m_rectPrintArea.Top + Me.m_HeaderHeight, Me.m_BodyWidth, tabelaWidth)
+            gridRect = New Rectangle(Me.m_rectPrintArea.Left + Me.m_BodyWidth + 2 * Me.m_InternalMargin, Me.m_rectPrintArea.Top + Me.m_HeaderHeight, Me.m_BodyWidth, tabelaHeight)
         End If
         Me.grid.DrawGrid(ev.Graphics, gridRect, False, False)
         ev.Graphics.DrawRectangle(Pens.DarkGray, gridRect)

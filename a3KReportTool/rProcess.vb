@@ -1,6 +1,6 @@
 Imports System
-Imports Syncfusion.Chart.Windows
-Imports Syncfusion.Grid.Windows
+Imports Syncfusion.Windows.Forms.Chart
+Imports Syncfusion.Windows.Forms.Grid
 
 Public Class RProcess
     Inherits ReportFactory
