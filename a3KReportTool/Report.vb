@@ -25,7 +25,7 @@ Public Class Report
     Private Const cProcessDtStart As String = "p2"
     Private Const cProcessDtFinish As String = "p3"
     Private Const cProcessStatus As String = "p4"
-    Private Const cProcessurationW As String = "p5"
+    Private Const cProcessDurationW As String = "p5"
     Private Const cProcessDurationC As String = "p6"
     Public Const cProcessNumSteps As String = "p7"
 
@@ -45,7 +45,7 @@ Public Class Report
     ''' are offered once, as csDurationWork and csDurationCal, whose real column depends on whether
     ''' the source is the process table or the joined step table.
     ''' </summary>
-    Private excludeSummarycolumns() As String = New String() {cProcessurationW, cProcessDurationC, cStepDurationW, cStepDurationC}
+    Private excludeSummarycolumns() As String = New String() {cProcessDurationW, cProcessDurationC, cStepDurationW, cStepDurationC}
 
     Private m_id As String
     Private m_reportType As dlgFormReport.eFormReportType
@@ -67,7 +67,7 @@ Public Class Report
     Private m_summaryColumn As ColumnDescription
     Private m_categoryColumns As New ArrayList
     Private m_filterColumns As New ArrayList
-    Private m_posibleSummary As New ArrayList
+    Private m_possibleSummary As New ArrayList
 
     Private m_calcFunction As CalcFunction = CalcFunction.Sum
     Private m_currentGroupColumnsCaptions As String
@@ -170,7 +170,7 @@ Public Class Report
 
     ReadOnly Property SummaryColumns() As ArrayList
         Get
-            Return m_posibleSummary
+            Return m_possibleSummary
         End Get
     End Property
 
@@ -308,7 +308,7 @@ Public Class Report
                 Else
                     colProcessParent(i).Caption = My.Resources.RT_DATA_SSTATUS
                 End If
-            ElseIf colname = cProcessurationW Then
+            ElseIf colname = cProcessDurationW Then
                 If Me.m_existSteps Then
                     colProcessParent(i).Caption = My.Resources.RT_DATA_PDURW
                 Else
@@ -397,7 +397,7 @@ Public Class Report
     Private Sub BuildCategoryAndFilterColumns()
         ' The count measure is added first, so index 0 is the fallback summary when the requested
         ' default is not found.
-        m_posibleSummary.Add(New ColumnDescription(csNumber, My.Resources.RT_COMM_TXT0005))
+        m_possibleSummary.Add(New ColumnDescription(csNumber, My.Resources.RT_COMM_TXT0005))
 
         'For process table
         For i As Short = 0 To m_main.Columns.Count - 1
@@ -410,7 +410,7 @@ Public Class Report
             ' Only Double columns can be summed or averaged.
             If m_main.Columns.Item(i).DataType.Name = "Double" AndAlso _
                 Not Me.excludeSummarycolumns.Contains(m_main.Columns.Item(i).ColumnName) Then
-                m_posibleSummary.Add(mainColDesc)
+                m_possibleSummary.Add(mainColDesc)
             End If
         Next
 
@@ -424,7 +424,7 @@ Public Class Report
                 If prop.ContainsKey("filter") AndAlso prop("filter") = 1 Then m_filterColumns.Add(stepColDesc)
                 If m_step.Columns.Item(i).DataType.Name = "Double" AndAlso _
                     Not Me.excludeSummarycolumns.Contains(m_step.Columns.Item(i).ColumnName) Then
-                   m_posibleSummary.Add(stepColDesc)
+                   m_possibleSummary.Add(stepColDesc)
                 End If
             Next
 
@@ -447,14 +447,14 @@ Public Class Report
             ' Generic duration measures. Their ColumnName is set to the process or step duration
             ' column each time the data source is chosen.
             Dim stepDurationWColumn As New ColumnDescription(csDurationWork, My.Resources.RT_DATA_SDURW)     'Duration work
-            m_posibleSummary.Add(stepDurationWColumn)
+            m_possibleSummary.Add(stepDurationWColumn)
            
             Dim stepDurationCColumn As New ColumnDescription(csDurationCal, My.Resources.RT_DATA_SDURC)    'Duration calendar
-            m_posibleSummary.Add(stepDurationCColumn)
+            m_possibleSummary.Add(stepDurationCColumn)
         End If
 
         ' The default is count until CalculateSummary finds the requested column.
-        m_summaryColumn = m_posibleSummary(0)
+        m_summaryColumn = m_possibleSummary(0)
     End Sub
 
     ''' <summary>
@@ -488,9 +488,9 @@ Public Class Report
     ''' </summary>
     Private Sub CalculateSummary(ByVal defaultSummary As String)
         Dim i As Integer
-        For i = 0 To m_posibleSummary.Count - 1
-            If CType(m_posibleSummary(i), ColumnDescription).ColumnName = defaultSummary Then
-                m_summaryColumn = m_posibleSummary(i)
+        For i = 0 To m_possibleSummary.Count - 1
+            If CType(m_possibleSummary(i), ColumnDescription).ColumnName = defaultSummary Then
+                m_summaryColumn = m_possibleSummary(i)
                 Exit For
             End If
         Next
@@ -520,7 +520,7 @@ Public Class Report
         Return carry
     End Function
 
-    Private Function PrepareJoindTable() As DataTable
+    Private Function PrepareJoinedTable() As DataTable
         ' The clone keeps the process columns in the same order, so a process row's ItemArray
         ' fills the leading columns of the joined table.
         Dim joinTable As DataTable = m_main.Clone
@@ -585,7 +585,7 @@ Public Class Report
         ' This is an inner join. A process with no remaining step rows does not appear in the
         ' joined table at all.
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -624,7 +624,7 @@ Public Class Report
                                action = String.Join(vbLf, (From p In g Select NullValueToBlank(p.Item(cStepAction))).ToArray)
 
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = Me.PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = Me.PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -659,7 +659,7 @@ Public Class Report
                                action = String.Join(vbLf, (From p In g Select NullValueToBlank(p.Item(cStepAction))).ToArray)
 
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -694,7 +694,7 @@ Public Class Report
                                action
 
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -728,7 +728,7 @@ Public Class Report
                                action
 
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -764,7 +764,7 @@ Public Class Report
                                action
 
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -798,7 +798,7 @@ Public Class Report
                                action
 
         Dim ds = From m In dsProcess Join s In dsStep On m.Item(cProcessUnid) Equals s.id Select sRow = m, sFields = s
-        Dim join_dsProcess_dsStep As DataTable = PrepareJoindTable()
+        Dim join_dsProcess_dsStep As DataTable = PrepareJoinedTable()
 
         With join_dsProcess_dsStep
             For Each stepRow In ds
@@ -922,14 +922,14 @@ Public Class Report
         ' filter stops applying.
         If existFilterStep Then Me.BuildFilterString()
 
-        For i = 0 To m_posibleSummary.Count - 1
-            Dim colDesc As ColumnDescription = CType(m_posibleSummary(i), ColumnDescription)
+        For i = 0 To m_possibleSummary.Count - 1
+            Dim colDesc As ColumnDescription = CType(m_possibleSummary(i), ColumnDescription)
             ' csDurationCal becomes s8 on the joined table and p6 on the process table.
             ' csDurationWork becomes s7 or p5.
             If colDesc.ColumnNameOrig = csDurationCal Then 'works for both, process and step reports
                 colDesc.ColumnName = CStr(IIf(isStatus, cStepDurationC, cProcessDurationC))
             ElseIf colDesc.ColumnNameOrig = csDurationWork Then
-                colDesc.ColumnName = CStr(IIf(isStatus, cStepDurationW, cProcessurationW))
+                colDesc.ColumnName = CStr(IIf(isStatus, cStepDurationW, cProcessDurationW))
             End If
             colDesc = Nothing
         Next

@@ -57,7 +57,7 @@ Public Class reportDefinition
         End Get
     End Property
 
-    Public ReadOnly Property ReportNeedInputParamters() As Boolean
+    Public ReadOnly Property ReportNeedInputParameters() As Boolean
         Get
             Return True
         End Get
@@ -116,7 +116,7 @@ End Class
 ''' </summary>
 Public Class ReportDefinitions
     Inherits Hashtable
-    Private m_reportDefinitonType As eReportDefinitionsType
+    Private m_reportDefinitionType As eReportDefinitionsType
 
     Public Enum eReportDefinitionsType
         Report = 1
@@ -125,8 +125,8 @@ Public Class ReportDefinitions
 
     Public Const DocType As Integer = 1
 
-    Public Sub New(ByVal reportDefinitonType As eReportDefinitionsType)
-        m_reportDefinitonType = reportDefinitonType
+    Public Sub New(ByVal reportDefinitionType As eReportDefinitionsType)
+        m_reportDefinitionType = reportDefinitionType
         GetReportDefinitions()
     End Sub
 
@@ -142,7 +142,7 @@ Public Class ReportDefinitions
             For i = 1 To viewEntries.count
                 viewEntry = viewEntries.GetNthentry(i)
                 Dim columnValues As Object = viewEntry.ColumnValues
-                If CInt(columnValues(3)) = m_reportDefinitonType Then
+                If CInt(columnValues(3)) = m_reportDefinitionType Then
                     ' Hashtable.Add throws if two entries share the same column 1 value.
                     Me.Add(columnValues(1), columnValues(2) + "#" + columnValues(4))
                 End If

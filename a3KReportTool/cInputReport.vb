@@ -19,7 +19,7 @@ Public Class cInputReport : Inherits System.Windows.Forms.UserControl : Implemen
     End Sub
 
 
-    Public Function GetInputParamters() As System.Collections.Hashtable Implements inputInterface.GetInputParamters
+    Public Function GetInputParameters() As System.Collections.Hashtable Implements inputInterface.GetInputParameters
         Dim ParamList As New Hashtable
         If (dt1.IsNullDate = True) OrElse (Not m_ParamsNeeded) Then
             ' An empty start, or a hidden panel, becomes 1900-01-01 so the filter keeps its lower
@@ -39,7 +39,7 @@ Public Class cInputReport : Inherits System.Windows.Forms.UserControl : Implemen
     End Function
 
     Public Function checkInputValues() As Boolean Implements inputInterface.checkInputValues
-        ' GetInputParamters reads this flag, so it must run first. Until it runs, or while the
+        ' GetInputParameters reads this flag, so it must run first. Until it runs, or while the
         ' panel is hidden, both bounds fall back to the wide defaults.
         m_ParamsNeeded = Me.Visible
 

@@ -103,7 +103,7 @@ Public Class dlgFormFilter
             F.SelectedString = C.Filter
             F.ColumnName = C.ColumnName
             If F.ShowDialog = Windows.Forms.DialogResult.OK Then
-                C.FilterDescription = CStr(F.SelectedStringDisplayFormated)
+                C.FilterDescription = CStr(F.SelectedStringDisplayFormatted)
                 C.Filter = F.SelectedString
                 GridDataBoundGrid1.Refresh()
             End If
@@ -122,7 +122,7 @@ Public Class dlgFormFilter
             F.txtColumnName.Text = C.ColumnCaption
             If F.ShowDialog = Windows.Forms.DialogResult.OK Then
                 C.Filter = F.SelectedString
-                C.FilterDescription = CStr(F.SelectedStringDisplayFormated)
+                C.FilterDescription = CStr(F.SelectedStringDisplayFormatted)
                 GridDataBoundGrid1.Refresh()
             End If
             F.Dispose()
@@ -138,7 +138,7 @@ Public Class dlgFormFilter
             F.txtColumnName.Text = C.ColumnCaption
             If F.ShowDialog = Windows.Forms.DialogResult.OK Then
                 C.Filter = F.SelectedString
-                C.FilterDescription = CStr(F.SelectedStringDisplayFormated)
+                C.FilterDescription = CStr(F.SelectedStringDisplayFormatted)
                 GridDataBoundGrid1.Refresh()
             End If
             F.Dispose()

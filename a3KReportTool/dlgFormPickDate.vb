@@ -24,7 +24,7 @@ Public Class dlgFormPickDate
         End Set
     End Property
 
-    Public ReadOnly Property SelectedStringDisplayFormated()
+    Public ReadOnly Property SelectedStringDisplayFormatted()
         Get
             Return pSelectedDisplayString
         End Get

@@ -23,7 +23,7 @@ Public Class dlgFormPickFilter
         End Set
     End Property
 
-    Public ReadOnly Property SelectedStringDisplayFormated() 
+    Public ReadOnly Property SelectedStringDisplayFormatted() 
         'return string tu user chon, thuong dung, dung de lai tren criteria
         'neu dang day ra mot string formated theo kieu hien thi, ko nhat thiet la nhu pselectedstring
         Get

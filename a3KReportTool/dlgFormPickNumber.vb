@@ -24,7 +24,7 @@ Public Class dlgFormPickNumber
         End Set
     End Property
 
-    ReadOnly Property SelectedStringDisplayFormated() As Object
+    ReadOnly Property SelectedStringDisplayFormatted() As Object
         Get
             Return Me.pSelectedDisplayString
         End Get

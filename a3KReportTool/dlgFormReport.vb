@@ -21,7 +21,7 @@ Public Class dlgFormReport
             Dim ipInterface As inputInterface = TryCast(Me.inputControl, inputInterface)
 
             If (ipInterface IsNot Nothing) Then
-                Return ipInterface.GetInputParamters
+                Return ipInterface.GetInputParameters
             Else
                 ' This is Nothing in Open mode, where no input control is created.
                 Return Nothing
@@ -104,8 +104,8 @@ Public Class dlgFormReport
         Me.lvPorocila.ResumeLayout()
     End Sub
 
-    Private Sub LoadNewReportDefinitions(ByVal reportDefinitonsType As a3KReportTool.ReportDefinitions.eReportDefinitionsType)
-        reportDefinitions = New a3KReportTool.ReportDefinitions(reportDefinitonsType)
+    Private Sub LoadNewReportDefinitions(ByVal reportDefinitionsType As a3KReportTool.ReportDefinitions.eReportDefinitionsType)
+        reportDefinitions = New a3KReportTool.ReportDefinitions(reportDefinitionsType)
 
         For Each de As DictionaryEntry In reportDefinitions
 
@@ -116,7 +116,7 @@ Public Class dlgFormReport
 
             ' The icon index is the definition type minus one, so only types 1 and 2 map to the
             ' two images in ImageList1.
-            lv = lvPorocila.Items.Add(sArr(0), reportDefinitonsType - 1)
+            lv = lvPorocila.Items.Add(sArr(0), reportDefinitionsType - 1)
             lv.SubItems.Add(sArr(1))
 
             lv.Tag = de.Key

@@ -2,6 +2,6 @@
 ''' The input part of dlgFormReport: the parameters a new report asks for, and their check.
 ''' </summary>
 Public Interface inputInterface
-    Function GetInputParamters() As Hashtable
+    Function GetInputParameters() As Hashtable
     Function checkInputValues() As Boolean
 End Interface

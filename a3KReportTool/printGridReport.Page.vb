@@ -3,7 +3,7 @@ Partial Public Class printGridReport
     ''' <summary>
     ''' Sets the print area, the body width (half of it: page one holds the grid and the chart side
     ''' by side, later pages two grid parts), the row heights, the rows per page and the first row
-    ''' of each part in gridPageSpliter.
+    ''' of each part in gridPageSplitter.
     ''' </summary>
     Private Sub CalcPageParameters()
         Dim onMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
@@ -20,9 +20,9 @@ Partial Public Class printGridReport
         Me.rowHeightHeader = Me.grid.Model.RowHeights(0)
         Me.rowHeight = If(Me.grid.Model.RowCount > 0, Me.grid.Model.RowHeights(1), Me.rowHeightHeader)
         Me.rowsPerPage = Math.Max(1, (Me.m_rectPrintArea.Height - Me.m_HeaderHeight - Me.rowHeightHeader) \ Math.Max(1, Me.rowHeight))
-        Me.gridPageSpliter = New ArrayList
+        Me.gridPageSplitter = New ArrayList
         For r As Integer = 1 To Math.Max(1, Me.grid.Model.RowCount) Step Me.rowsPerPage
-            Me.gridPageSpliter.Add(r)
+            Me.gridPageSplitter.Add(r)
         Next
         Me.printedPages = 0
         If onMono AndAlso Not Me.PrintController.IsPreview Then Me.PrintController = New MonoPrintController

@@ -17,7 +17,7 @@ Partial Public Class printGridReport
     ''' Each entry is the first grid row of one table part; part 0 goes on page one, later parts go
     ''' two per page.
     ''' </summary>
-    Private gridPageSpliter As ArrayList
+    Private gridPageSplitter As ArrayList
     Private m_HeaderHeight As Integer = 70
     Private m_InternalMargin As Short = 5
     Private m_BodyWidth As Integer
@@ -76,23 +76,23 @@ Partial Public Class printGridReport
         'Draw the grid rows of the part with the given index
 
         'Prevent drawing an invalid page
-        If indeks > Me.gridPageSpliter.Count - 1 Then
+        If indeks > Me.gridPageSplitter.Count - 1 Then
             Return
         End If
 
         'Hide the rows outside this part
         Select Case indeks
             Case 0      'First page
-                If Me.gridPageSpliter.Count > 1 Then
-                    Me.grid.SetRowHidden(CInt(Me.gridPageSpliter.Item(indeks + 1)), Me.grid.Model.RowCount, True)
+                If Me.gridPageSplitter.Count > 1 Then
+                    Me.grid.SetRowHidden(CInt(Me.gridPageSplitter.Item(indeks + 1)), Me.grid.Model.RowCount, True)
                 End If
 
-            Case Me.gridPageSpliter.Count - 1   'Last page
-                Me.grid.SetRowHidden(1, CInt(Me.gridPageSpliter.Item(indeks) - 1), True)
+            Case Me.gridPageSplitter.Count - 1   'Last page
+                Me.grid.SetRowHidden(1, CInt(Me.gridPageSplitter.Item(indeks) - 1), True)
 
             Case Else
-                Me.grid.SetRowHidden(1, CInt(Me.gridPageSpliter.Item(indeks) - 1), True)
-                Me.grid.SetRowHidden(CInt(Me.gridPageSpliter.Item(indeks + 1)), Me.grid.Model.RowCount, True)
+                Me.grid.SetRowHidden(1, CInt(Me.gridPageSplitter.Item(indeks) - 1), True)
+                Me.grid.SetRowHidden(CInt(Me.gridPageSplitter.Item(indeks + 1)), Me.grid.Model.RowCount, True)
 
         End Select
 
@@ -131,7 +131,7 @@ Partial Public Class printGridReport
         End If
         ' Continue while a part beyond index printedPages*2 exists. With 4 parts this gives 4 > 1
         ' and 4 > 3, then 4 > 5 fails, so three pages.
-        If Me.gridPageSpliter.Count > Me.printedPages * 2 + 1 Then
+        If Me.gridPageSplitter.Count > Me.printedPages * 2 + 1 Then
             ev.HasMorePages = True
         Else : ev.HasMorePages = False
         End If

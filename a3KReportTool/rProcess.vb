@@ -6,7 +6,7 @@ Public Class RProcess
     Inherits ReportFactory
 
 
-    Public Const PROCES_TABLE As String = "process3K"
+    Public Const PROCESS_TABLE As String = "process3K"
     Public Const PERSON_TABLE As String = "person3K"
 
     Public Const STATUS_TABLE As String = "step3K"
