@@ -38,12 +38,12 @@ Public Class reportDefinition
         Get
             Dim sum As Object = m_doc.getFirstItem("numDefault")
             ' A missing item and an empty first value both fall back to "_ac".
-            If sum Is Nothing Then Return "_ac"
+            If sum Is Nothing Then Return Report.csNumber
             Dim vsum As Object = sum.values
             If vsum(0) <> "" Then
                 Return vsum(0)
             Else
-                Return "_ac"
+                Return Report.csNumber
             End If
         End Get
     End Property

@@ -118,12 +118,12 @@ Public Class ReportDoc
             Dim item As Object = m_doc.getFirstItem("defaultSummary")
             If item Is Nothing Then
                 ' A missing item or an empty value both fall back to "_ac".
-                Return "_ac"
+                Return Report.csNumber
             End If
             If item.values(0) <> "" Then
                 Return item.values(0)
             Else
-                Return "_ac"
+                Return Report.csNumber
             End If
         End Get
     End Property

@@ -821,7 +821,7 @@ Partial Public Class cReport
         groupEngine.SetSourceList(m_report.FilterView)
         Dim columnDescription As ColumnDescription
         For Each columnDescription In m_report.SummaryColumns
-            If columnDescription.SummaryFunction >= 0 AndAlso columnDescription.ColumnName <> "_ac" Then
+            If columnDescription.SummaryFunction >= 0 AndAlso columnDescription.ColumnName <> Report.csNumber Then
                 Dim summaryDescriptor As SummaryDescriptor = New SummaryDescriptor("BDblAgg" & columnDescription.ColumnName, columnDescription.ColumnName, SummaryType.DoubleAggregate)
                 groupEngine.TableDescriptor.Summaries.Add(summaryDescriptor)
             End If
@@ -853,12 +853,12 @@ Partial Public Class cReport
 
         For Each colDesc As ColumnDescription In m_report.SummaryColumns
             If colDesc.SummaryFunction >= 0 Then
-                If colDesc.ColumnName <> "_ac" Then
+                If colDesc.ColumnName <> Report.csNumber Then
                     exIndex.Add(colDesc.ColumnName, exCounter)
 
                     sheet.SetText(1, exCounter, colDesc.ColumnCaption & " (" & Report.FunctionsTitles(colDesc.SummaryFunction) & ")")
                     exCounter += 1
-                ElseIf colDesc.ColumnName = "_ac" Then
+                ElseIf colDesc.ColumnName = Report.csNumber Then
                     iColErFunc = colDesc.SummaryFunction
                 End If
             End If
@@ -937,7 +937,7 @@ Partial Public Class cReport
 
         ' A summarized column that is hidden in the detail grid gets its own column after the shown ones.
         For Each colDesc As ColumnDescription In m_report.SummaryColumns
-            If colDesc.SummaryFunction >= 0 AndAlso colDesc.ColumnName <> "_ac" AndAlso Not exIndex.ContainsKey(colDesc.ColumnName) Then
+            If colDesc.SummaryFunction >= 0 AndAlso colDesc.ColumnName <> Report.csNumber AndAlso Not exIndex.ContainsKey(colDesc.ColumnName) Then
                 exIndex.Add(colDesc.ColumnName, exCounter)
                 sheet.SetText(1, exCounter, colDesc.ColumnCaption)
                 exCounter += 1
@@ -946,9 +946,9 @@ Partial Public Class cReport
 
         For Each colDesc As ColumnDescription In m_report.SummaryColumns
             If colDesc.SummaryFunction >= 0 Then
-                If colDesc.ColumnName <> "_ac" Then
+                If colDesc.ColumnName <> Report.csNumber Then
                     sheet.SetText(1, exIndex.Item(colDesc.ColumnName), sheet.GetText(1, exIndex.Item(colDesc.ColumnName)) & " (" & Report.FunctionsTitles(colDesc.SummaryFunction) & ")")
-                ElseIf colDesc.ColumnName = "_ac" Then
+                ElseIf colDesc.ColumnName = Report.csNumber Then
                     sheet.SetText(1, exCounter, My.Resources.RT_COMM_TXT0005 & " (" & Report.FunctionsTitles(colDesc.SummaryFunction) & ")")
                 End If
             End If
@@ -1009,20 +1009,20 @@ Partial Public Class cReport
         Dim columnDescription As ColumnDescription
         For Each columnDescription In m_report.SummaryColumns
             If columnDescription.SummaryFunction >= 0 Then
-                If columnDescription.ColumnName <> "_ac" Then
+                If columnDescription.ColumnName <> Report.csNumber Then
                     Dim exsum As ITreeTableSummary = g.GetSummary("BDblAgg" & columnDescription.ColumnName)
 
                     Dim sum As DoubleAggregateSummary = exsum
                     Select Case columnDescription.SummaryFunction
-                        Case 0 'trSum
+                        Case Report.CalcFunction.Sum
                             sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Sum)
-                        Case 1 ' trAvg
+                        Case Report.CalcFunction.Avg
                             sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Average)
-                        Case 2 ' trPerc
+                        Case Report.CalcFunction.PAll
                             Dim ex As ITreeTableSummary = topGroup.GetSummary("BDblAgg" & columnDescription.ColumnName)
                             Dim topsum As DoubleAggregateSummary = ex
                             sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Sum / topsum.Sum * 100)
-                        Case 3 'trPercOf
+                        Case Report.CalcFunction.PGroup
                             If g.GroupLevel < 0 Then
                                 sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), 100)
                             Else
@@ -1032,15 +1032,15 @@ Partial Public Class cReport
                             End If
                     End Select
                     sheet.Range.Item(startRow, exIndex.Item(columnDescription.ColumnName)).CellStyle.Font.Bold = exportDetail
-                ElseIf columnDescription.ColumnName = "_ac" Then
+                ElseIf columnDescription.ColumnName = Report.csNumber Then
                     Select Case columnDescription.SummaryFunction
-                        Case 0 'trSum
+                        Case Report.CalcFunction.Sum
                             sheet.SetNumber(startRow, exCounter, g.GetRecordCount())
-                        Case 1 ' trAvg
+                        Case Report.CalcFunction.Avg
                             sheet.SetNumber(startRow, exCounter, 1)
-                        Case 2 ' trPerc
+                        Case Report.CalcFunction.PAll
                             sheet.SetNumber(startRow, exCounter, g.GetRecordCount() / topGroup.GetRecordCount() * 100)
-                        Case 3 'trPercOf
+                        Case Report.CalcFunction.PGroup
                             If g.GroupLevel < 0 Then
                                 sheet.SetNumber(startRow, exCounter, 100)
                             Else

@@ -99,8 +99,8 @@ Public Class dlgFormSettings
         Dim Num As Short = 0
         Dim Cpt As Integer
         For Cpt = 0 To targetList.Count - 1
-            If CType(targetList(Cpt), ColumnDescription).ColumnNameOrig = "_a1" Then Num = CType(Num + 1, Short)
-            If CType(targetList(Cpt), ColumnDescription).ColumnNameOrig = "_a2" Then Num = CType(Num + 2, Short)
+            If CType(targetList(Cpt), ColumnDescription).ColumnNameOrig = Report.cgStatus Then Num = CType(Num + 1, Short)
+            If CType(targetList(Cpt), ColumnDescription).ColumnNameOrig = Report.cgApprover Then Num = CType(Num + 2, Short)
         Next
         If Num <> 0 Then
             If Num = 1 Then
@@ -129,7 +129,7 @@ Public Class dlgFormSettings
             Dim cpt As Short
             For cpt = 0 To listSummary.Count - 1
                 ' if Column is Summary Step (p7)
-                If CType(listSummary(cpt), ColumnDescription).ColumnName = "p7" Then
+                If CType(listSummary(cpt), ColumnDescription).ColumnName = Report.cProcessNumSteps Then
                     report.summaryNumStep = CType(listSummary(cpt), ColumnDescription)
                     Exit For
                 End If
@@ -154,7 +154,7 @@ Public Class dlgFormSettings
 
         ' p7 is no longer in the list, so IndexOf would give -1. The first column is chosen and
         ' made current instead.
-        If m_report.CurrentSummaryColumn.ColumnName = "p7" AndAlso Not report.summaryNumStep Is Nothing Then
+        If m_report.CurrentSummaryColumn.ColumnName = Report.cProcessNumSteps AndAlso Not report.summaryNumStep Is Nothing Then
             cbCatSumColumn.SelectedIndex = 0
             cbCatSumColumn.Text = CType(cbCatSumColumn.SelectedItem, ColumnDescription).ColumnCaption
             m_report.CurrentSummaryColumn = CType(cbCatSumColumn.SelectedItem, ColumnDescription)
@@ -220,7 +220,7 @@ Public Class dlgFormSettings
             InitSourceList()
             InitTargetList()
             ' if Column is _a1 or _a2 reinit
-            If col.ColumnNameOrig = "_a1" Or col.ColumnNameOrig = "_a2" Then
+            If col.ColumnNameOrig = Report.cgStatus Or col.ColumnNameOrig = Report.cgApprover Then
                 ' Moving _a1 or _a2 changes what ShowOnlyMainTable returns, and so whether p7 is
                 ' offered.
                 InitSummaryColumn()
@@ -241,7 +241,7 @@ Public Class dlgFormSettings
             ' Selection dans la liste source la colonne qui viens juste de se faire déplacée
             listBoxSource.SelectedIndex = sourceList.Count - 1
             ' if Column is _a1 or _a2 reinit
-            If col.ColumnNameOrig = "_a1" Or col.ColumnNameOrig = "_a2" Then
+            If col.ColumnNameOrig = Report.cgStatus Or col.ColumnNameOrig = Report.cgApprover Then
                 InitSummaryColumn()
             End If
         End If
