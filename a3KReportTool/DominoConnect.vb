@@ -22,7 +22,7 @@ Public Class DominoConnect
         m_init = True
         ' The text before the first "!" is the server and the text after the last "!" is the file.
         ' Without "!", the whole path is a local file and the server is "" (this computer).
-        Dim dbp As String() = CType(m_reportDatabasePath, String).Split("!"c)
+        Dim dbp As String() = m_reportDatabasePath.Split("!"c)
         m_db = m_s.GetDatabase(IIf(dbp.Length > 1, dbp(0), ""), dbp(dbp.Length - 1))
         If m_db Is Nothing OrElse Not m_db.isopen Then
             Throw New ApplicationException(My.Resources.RT_DCON_ERR0003 + " <" + m_reportDatabasePath + ">")

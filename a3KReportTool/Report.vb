@@ -993,8 +993,7 @@ Public Class Report
         ' Sum and Avg come from the double aggregate. For the count measure, Sum is the record
         ' count and Avg is always 1.
         If m_summaryColumn.ColumnName <> csNumber Then
-            Dim summary As ITreeTableSummary = g.GetSummary("BDblAgg")
-            Dim sum As DoubleAggregateSummary = CType(summary, DoubleAggregateSummary)
+            Dim sum As DoubleAggregateSummary = CType(g.GetSummary("BDblAgg"), DoubleAggregateSummary)
             dr.Item("Sum") = sum.Sum
             dr.Item("Avg") = sum.Average
             If parentId = -1 Then
@@ -1145,9 +1144,9 @@ Public Class Report
             ' m_groups(i). For example, a second-level row gives parentIds = {row, parent} and
             ' level 1. Then i = 0 takes the parent with m_groups(0), and i = 1 takes the row with
             ' m_groups(1).
-            Dim subLevelDescription As String = CStr(m_groupDataTable.Rows.Find(parentIds(CShort(level - i))).Item("Description"))
+            Dim subLevelDescription As String = CStr(m_groupDataTable.Rows.Find(parentIds(level - i)).Item("Description"))
             newFilter = newFilter + IIf(newFilter = "", "", " AND ") & _
-                                    BuildFilterString(CType(m_groups(i), ColumnDescription).ColumnName, m_groupDataTable.Rows.Find(parentIds(CShort(level - i))).Item("Category"))
+                                    BuildFilterString(CType(m_groups(i), ColumnDescription).ColumnName, m_groupDataTable.Rows.Find(parentIds(level - i)).Item("Category"))
 
             strFilterDescription = strFilterDescription + IIf(strFilterDescription = "", subLevelDescription, " / " & subLevelDescription)
         Next

@@ -100,16 +100,14 @@ Module SharedModule
 
     Public ReadOnly Property IsProcess() As Boolean
         Get
-            Dim isProc As String = GetParam(RT_PARAM_ISPROCESS)
             ' Only exactly "1" counts as true.
-            Return isProc = "1"
+            Return GetParam(RT_PARAM_ISPROCESS) = "1"
         End Get
     End Property
 
     Public ReadOnly Property CustomerId() As String
         Get
-            Dim custId As String = GetParam(RT_PARAM_CUSTOMERID)
-            Return custId
+            Return GetParam(RT_PARAM_CUSTOMERID)
         End Get
     End Property
 
@@ -122,9 +120,7 @@ Module SharedModule
             If evDate = "" OrElse evDate.Length <> 8 OrElse Not IsNumeric(evDate) Then Return ""
             Try
                 Dim evDateTime As New Date(CType(evDate.Substring(0, 4), Integer), CType(evDate.Substring(4, 2), Integer), CType(evDate.Substring(6, 2), Integer))
-                With evDateTime
-                    result = .ToString("d")
-                End With
+                result = evDateTime.ToString("d")
             Catch ex As Exception
                 ' A date that cannot exist, such as month 13, returns the raw parameter text.
                 result = evDate

@@ -261,8 +261,6 @@ Partial Public Class cReport
     Private Sub NavigationView1_BarSelectionChanged(ByVal sender As Object, ByVal e As Syncfusion.Windows.Forms.Tools.Navigation.BarSelectionChangedEventArgs) Handles NavigationView1.BarSelectionChanged
         gridGroups.SuspendInvalidate()
 
-        Dim currentBar As Bar = e.Bar
-
         m_viewGroups.RowFilter = "ParentId=" & e.Bar.Tag
 
         gridGroups.DataSource = m_viewGroups
@@ -734,7 +732,7 @@ Partial Public Class cReport
         gridDetail.Invalidate()
     End Sub
     Private Sub cmGridDetail_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmGridDetail.Opening
-        tsmDeleteColumn.Enabled = If(tsmDeleteColumn.Tag > -1 AndAlso gridDetail.Model.ColCount - gridDetail.Model.ColHiddenEntries.Count > 1, True, False)
+        tsmDeleteColumn.Enabled = tsmDeleteColumn.Tag > -1 AndAlso gridDetail.Model.ColCount - gridDetail.Model.ColHiddenEntries.Count > 1
 
         tsmAddColumn.DropDownItems.Clear()
         Dim cc As Integer
@@ -750,7 +748,7 @@ Partial Public Class cReport
                 End If
             Next
         End With
-        tsmAddColumn.Enabled = If(tsmAddColumn.DropDownItems.Count > 0, True, False)
+        tsmAddColumn.Enabled = tsmAddColumn.DropDownItems.Count > 0
 
     End Sub
 
@@ -887,8 +885,7 @@ Partial Public Class cReport
         Dim en As IDictionaryEnumerator = exIndex.GetEnumerator()
 
         While (en.MoveNext)
-            Dim v As Object = en.Current()
-            entry = DirectCast(v, DictionaryEntry)
+            entry = DirectCast(en.Current, DictionaryEntry)
 
             formatString = m_report.GetFormatForColumn(entry.Key)
             If formatString <> "" Then
@@ -971,8 +968,7 @@ Partial Public Class cReport
         Dim formatString As String
         Dim en As IDictionaryEnumerator = exIndex.GetEnumerator()
         While (en.MoveNext)
-            Dim v As Object = en.Current()
-            entry = DirectCast(v, DictionaryEntry)
+            entry = DirectCast(en.Current, DictionaryEntry)
 
             formatString = m_report.GetFormatForColumn(entry.Key)
             If formatString <> "" Then
@@ -1010,24 +1006,20 @@ Partial Public Class cReport
         For Each columnDescription In m_report.SummaryColumns
             If columnDescription.SummaryFunction >= 0 Then
                 If columnDescription.ColumnName <> Report.csNumber Then
-                    Dim exsum As ITreeTableSummary = g.GetSummary("BDblAgg" & columnDescription.ColumnName)
-
-                    Dim sum As DoubleAggregateSummary = exsum
+                    Dim sum As DoubleAggregateSummary = g.GetSummary("BDblAgg" & columnDescription.ColumnName)
                     Select Case columnDescription.SummaryFunction
                         Case Report.CalcFunction.Sum
                             sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Sum)
                         Case Report.CalcFunction.Avg
                             sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Average)
                         Case Report.CalcFunction.PAll
-                            Dim ex As ITreeTableSummary = topGroup.GetSummary("BDblAgg" & columnDescription.ColumnName)
-                            Dim topsum As DoubleAggregateSummary = ex
+                            Dim topsum As DoubleAggregateSummary = topGroup.GetSummary("BDblAgg" & columnDescription.ColumnName)
                             sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Sum / topsum.Sum * 100)
                         Case Report.CalcFunction.PGroup
                             If g.GroupLevel < 0 Then
                                 sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), 100)
                             Else
-                                Dim ex As ITreeTableSummary = g.ParentGroup.GetSummary("BDblAgg" & columnDescription.ColumnName)
-                                Dim topsum As DoubleAggregateSummary = ex
+                                Dim topsum As DoubleAggregateSummary = g.ParentGroup.GetSummary("BDblAgg" & columnDescription.ColumnName)
                                 sheet.SetNumber(startRow, exIndex.Item(columnDescription.ColumnName), sum.Sum / topsum.Sum * 100)
                             End If
                     End Select
@@ -1063,8 +1055,7 @@ Partial Public Class cReport
                     Dim entry As DictionaryEntry
                     Dim en As IDictionaryEnumerator = exIndex.GetEnumerator()
                     While (en.MoveNext)
-                        Dim v As Object = en.Current()
-                        entry = DirectCast(v, DictionaryEntry)
+                        entry = DirectCast(en.Current, DictionaryEntry)
 
                         If IsDBNull(g.Records(i).GetValue(entry.Key)) Then
                             sheet.SetBlank(startRow, entry.Value)
@@ -1123,8 +1114,7 @@ Partial Public Class cReport
                 Dim val As Object
                 Dim en As IDictionaryEnumerator = exIndex.GetEnumerator()
                 While (en.MoveNext)
-                    Dim v As Object = en.Current()
-                    entry = DirectCast(v, DictionaryEntry)
+                    entry = DirectCast(en.Current, DictionaryEntry)
 
                     val = .DataSource(j)(entry.Key)
                     If IsDBNull(val) Then
@@ -1145,8 +1135,7 @@ Partial Public Class cReport
         Dim formatString As String
         Dim en1 As IDictionaryEnumerator = exIndex.GetEnumerator()
         While (en1.MoveNext)
-            Dim v1 As Object = en1.Current()
-            entry1 = DirectCast(v1, DictionaryEntry)
+            entry1 = DirectCast(en1.Current, DictionaryEntry)
 
             formatString = m_report.GetFormatForColumn(entry1.Key)
             If formatString <> "" Then

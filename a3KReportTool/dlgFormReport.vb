@@ -138,7 +138,7 @@ Public Class dlgFormReport
             Dim sTxt As String = s.Substring(1, s.Length - 1)
             Dim lv As ListViewItem
 
-            lv = lvPorocila.Items.Add(sTxt, CInt(sT))
+            lv = lvPorocila.Items.Add(sTxt, sT)
             lv.Tag = de.Key
         Next
 

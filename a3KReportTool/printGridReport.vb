@@ -12,7 +12,7 @@ Partial Public Class printGridReport
     Private rowHeight As Integer = 0
     Private rowsPerPage As Integer = 0
     Private m_HeaderText As String = ""
-    Private m_HeaderCategories As String = CStr(0)
+    Private m_HeaderCategories As String = "0"
     ''' <summary>
     ''' Each entry is the first grid row of one table part; part 0 goes on page one, later parts go
     ''' two per page.
