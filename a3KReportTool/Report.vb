@@ -1,5 +1,4 @@
 Imports Syncfusion.Grouping     'Grouping, grid
-Imports Syncfusion.Collections.BinaryTree
 Imports NavigationBar = Syncfusion.Windows.Forms.Tools.Navigation.Bar
 
 Public Class Report

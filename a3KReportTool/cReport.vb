@@ -4,7 +4,6 @@ Imports Syncfusion.Grouping
 Imports Syncfusion.Windows.Forms
 Imports Syncfusion.Windows.Forms.Chart
 Imports Syncfusion.Windows.Forms.Tools.Navigation
-Imports Syncfusion.Collections.BinaryTree
 Imports System.Drawing.Printing
 Imports System.IO
 
